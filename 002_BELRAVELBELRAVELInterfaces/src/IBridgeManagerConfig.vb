@@ -1,0 +1,2 @@
+Imports System.Data.SqlClient
+Imports BELRAVEL.DBCommon.DBCommon

@@ -1,0 +1,211 @@
+Option Explicit On
+
+Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports Utils = BELRAVEL
+
+Namespace Email
+
+    <Serializable()> _
+    Public Class FolderAction
+        Inherits SingleBaseValidator
+        Implements BELRAVEL.IFolderAction
+
+#Region " Private Variables "
+
+        Private _account As BELRAVEL.IAccount
+        Private _emailAddress As String
+        Private _id As Integer
+        Private _oldID As Integer
+        Private _parent As BELRAVEL.IFolderActionList
+        Private _supplier As BELRAVEL.ISupplier
+
+#End Region
+
+#Region " Constructor "
+
+        ''' <summary>
+        ''' Default constructor
+        ''' </summary>
+        Public Sub New()
+            'no implementation
+        End Sub
+
+#End Region
+
+#Region " Public Properties "
+
+        ''' <summary>
+        ''' Creates a unique key to the object
+        ''' </summary>
+        Public Overrides Property UniqueKey() As String
+            Get
+                Return Me._id.ToString
+            End Get
+            Set(ByVal Value As String)
+                ' Goes through ID, so the key must be numeric text or CInt throws
+                ' InvalidCastException.
+                Me.ID = CInt(Value)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gets / Sets the owner Account
+        ''' </summary>
+        Public Property Account() As BELRAVEL.IAccount Implements BELRAVEL.IFolderAction.Account
+            Get
+                Return _account
+            End Get
+            Set(ByVal Value As BELRAVEL.IAccount)
+                _account = Value
+                MyBase.Status = Utils.eStatus.dirty
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gets / Sets the Email Address for the managed Folder
+        ''' </summary>
+        Public Property EmailAddress() As String Implements BELRAVEL.IFolderAction.EmailAddress
+            Get
+                Return _emailAddress
+            End Get
+            Set(ByVal Value As String)
+                _emailAddress = Value
+                MyBase.Status = Utils.eStatus.dirty
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gets / Sets the database Identifier
+        ''' </summary>
+        Public Property ID() As Integer Implements BELRAVEL.IFolderAction.ID
+            Get
+                Return _id
+            End Get
+            Set(ByVal Value As Integer)
+                _id = Value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gets / Sets the back up pointer to the Parent Collection
+        ''' </summary>
+        Public Property Parent() As BELRAVEL.IFolderActionList Implements BELRAVEL.IFolderAction.Parent
+            Get
+                Return _parent
+            End Get
+            Set(ByVal Value As BELRAVEL.IFolderActionList)
+                _parent = Value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Gets / Sets the Supplier
+        ''' </summary>
+        Public Property Supplier() As BELRAVEL.ISupplier Implements BELRAVEL.IFolderAction.Supplier
+            Get
+                Return _supplier
+            End Get
+            Set(ByVal Value As BELRAVEL.ISupplier)
+                ' Unlike Account and EmailAddress, changing Supplier does not mark the action
+                ' dirty.
+                _supplier = Value
+            End Set
+        End Property
+
+#End Region
+
+#Region " Interface Functions "
+
+        ''' <summary>
+        ''' Validates the data of the object.
+        ''' </summary>
+        ''' <returns>True if the data is valid.</returns>
+        Public Overrides Function Validate() As Boolean
+            ' Every FolderAction passes validation, and Errors and Warnings are left untouched.
+            Return True
+        End Function
+
+#End Region
+
+#Region " Public Procedures "
+
+        ''' <summary>
+        ''' Creates a copy of the FolderAction
+        ''' </summary>
+        Public Function Clone() As BELRAVEL.IFolderAction Implements BELRAVEL.IFolderAction.Clone
+            ' Shallow copy: the copy shares the same Account, Supplier and Parent objects.
+            Return CType(Me.MemberwiseClone, BELRAVEL.IFolderAction)
+        End Function
+
+        ''' <summary>
+        ''' Serializes the object data into a binary writer
+        ''' </summary>
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+            ' Layout: detail byte, ID, old ID, address, account ID, supplier ID, then status.
+            bw.Write(CByte(DetailLevel))
+            bw.Write(Me._id)
+            bw.Write(Me._oldID)
+            If String.IsNullOrEmpty(Me._emailAddress) Then
+                bw.Write("")
+            Else
+                bw.Write(Me._emailAddress)
+            End If
+            ' Only the IDs of the linked Account and Supplier go on the stream, with 0 when none
+            ' is set, so the reader receives IDs rather than the objects.
+            If Me._account IsNot Nothing Then
+                bw.Write(Me._account.ID)
+            Else
+                bw.Write(CInt(0))
+            End If
+            If Me._supplier IsNot Nothing Then
+                bw.Write(Me._supplier.ID)
+            Else
+                bw.Write(CInt(0))
+            End If
+            bw.Write(CInt(Me.Status))
+        End Sub
+
+        ''' <summary>
+        ''' Deserializes the object data from a binary reader
+        ''' </summary>
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IFolderActionList)
+            ' Read only to keep the stream aligned with the detail byte written first.
+            Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)
+            Me._id = br.ReadInt32
+            Me._oldID = br.ReadInt32
+            Me._emailAddress = br.ReadString
+            ' The ID is written into the Account object already held, which a clone also shares.
+            ' With no Account held, the value is read and dropped so the following fields stay
+            ' aligned.
+            If Me._account IsNot Nothing Then
+                Me._account.ID = br.ReadInt32
+            Else
+                br.ReadInt32()
+            End If
+            ' Same rule as Account: with no Supplier held, the ID is consumed and discarded.
+            If Me._supplier IsNot Nothing Then
+                Me._supplier.ID = br.ReadInt32
+            Else
+                br.ReadInt32()
+            End If
+            ' Status comes last, after every data field.
+            Me.Status = CType(br.ReadInt32, Utils.eStatus)
+        End Sub
+
+        ''' <summary>
+        ''' Gets / Sets OldID used in synchronization data
+        ''' </summary>
+        Public Property OldID() As Integer Implements BELRAVEL.IOldIDField.OldID
+            Get
+                Return _oldID
+            End Get
+            Set(ByVal Value As Integer)
+                _oldID = Value
+            End Set
+        End Property
+
+#End Region
+
+    End Class
+
+End Namespace
