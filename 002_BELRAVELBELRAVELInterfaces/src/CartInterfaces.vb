@@ -692,129 +692,6 @@ Public Interface IUserPayroll
 End Interface
 #End Region
 #Region " Follow up and Comments "
-Public Interface IFollowupList
-
-    ''' <summary>
-    ''' Parent is typed Object. Under Option Strict On, callers must cast it before calling any
-    ''' member on it.
-    ''' </summary>
-    Property Parent() As Object
-    ''' <summary>
-    ''' Unlike the other lists, IsDirty returns an ArrayList here. Under Option Strict On it
-    ''' cannot be used directly as an If condition.
-    ''' </summary>
-    ReadOnly Property IsDirty() As ArrayList
-    Function NewFollowup() As IFollowup
-    ReadOnly Property AllUserIds() As String
-    Function Save() As Boolean
-    Function Load() As Boolean
-    Function GetList() As ArrayList
-    Function Delete(ByVal Folowup As IFollowup) As Boolean
-    Property NextUserID() As Integer
-    Property AscOrder() As Boolean
-
-End Interface
-Public Interface IFollowup
-    Inherits IComparable
-
-    Property ID() As Integer
-    Property NotifyDt() As Date
-    Property CreateDt() As Date
-    Property ChangeDt() As Date
-    Property ChangeBy() As IUser
-    Property CreateBy() As IUser
-    Property Comment() As String
-    Property Assignees() As IFollowupList
-    Property UnreadCount() As Integer
-    Property Parent() As IFollowupFolder
-    Function ForwardComment(ByVal Comment As IFollowup) As IFollowup
-    Function Load() As Boolean
-    Function Save() As Boolean
-    ''' <summary>
-    ''' IFollowup's IsDirty is a Boolean, unlike the ArrayList returned by
-    ''' IFollowupList.IsDirty.
-    ''' </summary>
-    ReadOnly Property IsDirty() As Boolean
-
-End Interface
-Public Interface IFollowupFolderList
-
-    Property ParentID() As Integer
-    Property Parent() As IUser
-    Function Count() As Long
-    ReadOnly Property Item(ByVal name As String) As IFollowupFolder
-    ReadOnly Property Item(ByVal id As Long) As IFollowupFolder
-    Function Load() As Boolean
-    ''' <summary>
-    ''' IsDirty returns an ArrayList here as well, not a Boolean.
-    ''' </summary>
-    ReadOnly Property IsDirty() As ArrayList
-    Function NewFolder() As IFollowupFolder
-    Function GetList() As ArrayList
-    Function Save() As Boolean
-    Function DeleteByID(ByVal ID As Integer) As Boolean
-    Property IncludeChild() As Boolean
-
-End Interface
-''' <summary>
-''' Inherits IFollowupList, so IsDirty returns an ArrayList here too.
-''' </summary>
-Public Interface IPersonalTaskList
-    Inherits IFollowupList
-
-    Property Name() As String
-    Property FolderID() As Integer
-    Function Items(ByVal Dt As Date) As IPersonalTask()
-    Function AllItems() As IPersonalTask()
-
-End Interface
-Public Interface IFollowupFolder
-
-    Property Parent() As IFollowupFolderList
-    Function Load(ByVal FolderID As Integer) As Boolean
-    Function Save() As Boolean
-
-End Interface
-Public Interface IPersonalTask
-    Inherits IFollowup
-
-    Property DueDate() As Date
-    Property Name() As String
-    Property StatusID() As Integer
-    Property IsCompleted() As Boolean
-    Property PriorityLevel() As eTaskPriority
-
-End Interface
-Public Interface IAssignedTaskList
-    Inherits IFollowupList
-
-    Sub Sort(ByVal SortBy As eAssignedTaskSort)
-    Function ForwardTasks(ByVal NewUser As IUser) As Integer
-    ''' <summary>
-    ''' IFollowupList declares no Item, so indexed access by ID exists only through this derived
-    ''' interface.
-    ''' </summary>
-    ReadOnly Property Item(ByVal ID As Integer) As IAssignedTask
-    Property UserID() As Integer
-    ReadOnly Property OpenTaskCount() As Integer
-    ReadOnly Property ID() As Integer
-
-End Interface
-Public Interface IAssignedTask
-    Inherits IFollowup
-
-    Property PriorityLevel() As eTaskPriority
-    Property DueDate() As Date
-    Property Status() As IAssignedTaskStatus
-    Property Order() As IOrder
-    Property Ticket() As ITicket
-    Property Account() As IAccount
-    ReadOnly Property CustomerEmail() As String
-    Function ReminderDt() As Date
-    Function Member() As IAssignedTaskMember
-    Property StatusID() As Integer
-
-End Interface
 Public Interface IAssignedTaskMember
 
     Function Load() As Object
@@ -866,32 +743,6 @@ Public Interface INote
     Function MessageList() As IMessageList
 
 End Interface
-Public Interface IMessageList
-    Inherits IComparable
-
-    Function Count() As Integer
-    ReadOnly Property Item(ByVal MessageID As Integer) As IMessage
-    Function Load() As Boolean
-    Function GetList() As ArrayList
-    Function Save() As Boolean
-    Function Validate() As ArrayList
-    Function NewMessage() As IMessage
-    ReadOnly Property Parent() As INote
-
-End Interface
-Public Interface IMessage
-    Inherits IComparable
-
-    Property ID() As Integer
-    Property NoteID() As Integer
-    Property Comment() As String
-    Property SenderName() As String
-    Property CreateDt() As Date
-    Property IsSender() As Boolean
-    Property Parent() As IMessageList
-    Function Save() As Boolean
-
-End Interface
 ''' <summary>
 ''' Notifications are keyed by eItemSourceType, one entry per source.
 ''' </summary>
@@ -910,16 +761,6 @@ Public Interface INotification
     Property isNew() As Boolean
     Function Load() As Boolean
     Function Save() As Boolean
-
-End Interface
-Public Interface ISubscriptionList
-
-    ReadOnly Property Item(ByVal name As eSubscriptionItem) As String
-    ''' <summary>
-    ''' Item is read-only, so values are changed only through SetValue.
-    ''' </summary>
-    Sub SetValue(ByVal scr As eSubscriptionItem, ByVal val As String)
-    Function AllItems() As ArrayList
 
 End Interface
 #End Region

@@ -265,6 +265,7 @@ Public Interface IAccount
     Property PartnerAccount As Boolean
     Property DBA As String
     Property ThemeID As Integer
+    Property SortStyle As String
     Property Revenue As String
     Property TicketSymbol As String
     Property CompanyPhone1 As String

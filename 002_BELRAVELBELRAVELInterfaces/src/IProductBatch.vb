@@ -1,5 +1,5 @@
 Public Interface IProductBatch
-    Inherits BELRAVEL.BELRAVELInterfaces.ISingleBase
+    Inherits ISingleBase
 
     Property ID() As Integer
     Property Filename() As String

@@ -70,13 +70,13 @@ Public Interface IProductSearch
     ''' Sorting needs the IConfigMgr passed with it; GetSortFilter reads back the current
     ''' eProductSort.
     ''' </summary>
-    Sub SetSortFilter(ByVal NewSort As BELRAVEL.BELRAVELInterfaces.eProductSort, ByVal Config As IConfigMgr)
+    Sub SetSortFilter(ByVal NewSort As eProductSort, ByVal Config As IConfigMgr)
     Sub SetBridge(ByVal Bridge As IBridgeProductSearch)
     Sub SetCredentials(ByVal Cred As Object)
     Property WdAccountID() As Integer
 
 
-    Function GetSortFilter() As BELRAVEL.BELRAVELInterfaces.eProductSort
+    Function GetSortFilter() As eProductSort
 
     ''' <summary>
     ''' AddFilter is chosen by argument type: a category, a brand, a price range as two Doubles,

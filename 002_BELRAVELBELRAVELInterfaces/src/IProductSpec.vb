@@ -2,7 +2,7 @@
 ''' One name and value row of a specification sheet. Filter links the row to a search filter.
 ''' </summary>
 Public Interface IProductSpec
-    Inherits BELRAVELInterfaces.ISingleBase, System.IComparable
+    Inherits ISingleBase, System.IComparable
 
     Property Name() As String
     Property Value() As String

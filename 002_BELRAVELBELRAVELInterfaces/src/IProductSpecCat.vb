@@ -4,7 +4,7 @@ Imports System.Collections.Generic
 ''' A named group of specs that owns its IProductSpecList.
 ''' </summary>
 Public Interface IProductSpecCat
-    Inherits BELRAVELInterfaces.ISingleBase, System.IComparable
+    Inherits ISingleBase, System.IComparable
 
     'Field Declarations
     Property ID() As Integer

@@ -2,7 +2,7 @@
 ''' A vehicle submodel under a model. Fit and CarAppSubModelID sit beside the catalog fields.
 ''' </summary>
 Public Interface IProductSubModel
-    Inherits BELRAVELInterfaces.ISingleBase, System.IComparable
+    Inherits ISingleBase, System.IComparable
 
     Property ID() As Integer
     Property Name() As String

@@ -18,8 +18,8 @@ Public Interface ITicketWorker
        ''' False, True) resolve to them; the no-argument form must be named. Swapping the three
        ''' Booleans still compiles.
        ''' </summary>
-       Default ReadOnly Property RecordedTime(ByVal InProgressTimeOnly As Boolean) As ITicketWorkerTime()
-       Default ReadOnly Property RecordedTime(ByVal InProgressTime As Boolean, ByVal NotStartedTime As Boolean, ByVal FinishedTime As Boolean) As ITicketWorkerTime()
+       ReadOnly Property RecordedTime(ByVal InProgressTimeOnly As Boolean) As ITicketWorkerTime()
+       ReadOnly Property RecordedTime(ByVal InProgressTime As Boolean, ByVal NotStartedTime As Boolean, ByVal FinishedTime As Boolean) As ITicketWorkerTime()
 
 	ReadOnly Property OpenTime() As ITicketWorkerTime()
 	ReadOnly Property OpenTime(ByVal Task As ITicketWorkerTask) As ITicketWorkerTime

@@ -136,7 +136,7 @@ Public Interface IWebsiteSettings
     ''' returns a tab. VB only allows a parameterized property as the default, which is why the
     ''' array form above cannot be the default.
     ''' </summary>
-    Default ReadOnly Property ProductTabs(ByVal Name As String) As ITabButton
+    ReadOnly Property ProductTabs(ByVal Name As String) As ITabButton
 
     Property ProductLiveInventoryView As eProductLiveInventoryView
     Property ProductShowBrand As Boolean

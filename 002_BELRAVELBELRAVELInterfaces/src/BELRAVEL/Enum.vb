@@ -111,6 +111,9 @@ Public Enum eMailMessageFilterType As Integer
     Returns = 3
     LinkPartners = 4
     NonDelivery = 5
+    Supplier = Suppliers
+    Ticket = Tickets
+    Rma = Returns
 End Enum
 
 Public Enum eEmotion As Integer
@@ -180,6 +183,32 @@ Public Enum eStatus
     IsUpdated = 2
     IsDeleted = 3
     IsExisting = 4
+    ' Names the other parts use for the same five states
+    Loading = IsInvalid
+    Unsaved = IsNew
+    [New] = IsNew
+    Added = IsNew
+    NewEntry = IsNew
+    Draft = IsNew
+    ToInsert = IsNew
+    Copied = IsNew
+    Updated = IsUpdated
+    Dirty = IsUpdated
+    Changed = IsUpdated
+    Modified = IsUpdated
+    Edited = IsUpdated
+    IsChanged = IsUpdated
+    LoadedChild = IsUpdated
+    Deleted = IsDeleted
+    ToDelete = IsDeleted
+    Unchanged = IsExisting
+    Saved = IsExisting
+    UpToDate = IsExisting
+    OK = IsExisting
+    Clean = IsExisting
+    Synchronized = IsExisting
+    Unmodified = IsExisting
+    Loaded = IsExisting
 End Enum
 
 Public Enum eTicketStatus
@@ -270,6 +299,13 @@ Public Enum eState
     Unknown = 0
     Full = 1
     [Partial] = 2
+    Loaded = Full
+    FullyLoaded = Full
+    Complete = Full
+    LoadComplete = Full
+    AllData = Full
+    LoadedMinimal = [Partial]
+    NameLoaded = [Partial]
 End Enum
 
 ''' <summary>
@@ -439,6 +475,10 @@ Public Enum eEmailMarketingLogicalLinkType As Byte
     None = 0
     LogicalAND = 1
     LogicalOR = 2
+    [And] = LogicalAND
+    AndLink = LogicalAND
+    [Or] = LogicalOR
+    OrLink = LogicalOR
 End Enum
 
 ''' <summary>
@@ -465,6 +505,43 @@ Public Enum eEmailMarketingCondition As Byte
     ColorBiege = 16
     ColorLightPink = 17
     ColorLightBlue = 18
+    [Is] = ConditionIs
+    [Equals] = ConditionIs
+    EqualTo = ConditionIs
+    [IsNot] = ConditionIsNot
+    DoesNotEqual = ConditionIsNot
+    NotEqualTo = ConditionIsNot
+    GreaterThan = ConditionGreaterThan
+    LessThan = ConditionLessThan
+    Contains = ConditionContains
+    ContainsString = ConditionContains
+    DoesNotContain = ConditionNotContains
+    DoesNotContainString = ConditionNotContains
+    NotEquals = ConditionNotContains
+    StartsWith = ConditionStartsWith
+    EndsWith = ConditionEndsWith
+    Empty = ConditionEmpty
+    IsEmpty = ConditionEmpty
+    NotEmpty = ConditionNotEmpty
+    IsNotEmpty = ConditionNotEmpty
+    EqualGreaterThan = ConditionEqualGreaterThan
+    EqualOrGreaterThan = ConditionEqualGreaterThan
+    GreaterThanOrEqualTo = ConditionEqualGreaterThan
+    EqualLessThan = ConditionEqualLessThan
+    EqualOrLessThan = ConditionEqualLessThan
+    LessThanOrEqualTo = ConditionEqualLessThan
+    HighlightOrange = ColorOrange
+    HighlightedOrange = ColorOrange
+    HighlightLime = ColorLime
+    HighlightedLime = ColorLime
+    HighlightYellow = ColorYellow
+    HighlightedYellow = ColorYellow
+    HighlightBiege = ColorBiege
+    HighlightedBiege = ColorBiege
+    HighlightPink = ColorLightPink
+    HighlightedPink = ColorLightPink
+    HighlightBlue = ColorLightBlue
+    HighlightedBlue = ColorLightBlue
 End Enum
 
 Public Enum eEmailMarketingFilterType As Integer
@@ -543,6 +620,8 @@ Public Enum eResponderEventAction As Byte
     Skip = 1
     [Stop] = 2
     Start = 3
+    SendNext = Send
+    SkipMessage = Skip
 End Enum
 
 Public Enum eResponderEventCondition As Byte
@@ -694,6 +773,8 @@ Public Enum eFollowupType As Integer
     None = 0
     Pending = 1
     Complete = 2
+    WaitResponse = 3
+    Documents = 4
 End Enum
 
 Public Enum eOrderProcessType As Integer
@@ -913,6 +994,7 @@ Public Enum eProductShipType As Integer
     Dynamic = 0
     FlatRate = 1
     Free = 2
+    GlobalFlatRate = 3
 End Enum
 
 
@@ -973,6 +1055,7 @@ Public Enum eOptionDisplay As Byte
     DropDown = 0
     RadioButtons = 1
     CustomText = 2
+    SingleVertical = 3
 End Enum
 
 
@@ -1096,6 +1179,30 @@ Public Enum eDetailLevel As Byte
     JustMe = 1
     UpdatedOnly = 2
     Full = 3
+    ' Names the other parts use for the same four levels
+    NameOnly = IdOnly
+    NamesOnly = IdOnly
+    CascadingLookupsOnly = IdOnly
+    Minimal = JustMe
+    Minimum = JustMe
+    BareMinimum = JustMe
+    NoSubObjects = JustMe
+    Header = JustMe
+    MetaData = JustMe
+    [Partial] = JustMe
+    Modified = UpdatedOnly
+    Dirty = UpdatedOnly
+    DirtyOnly = UpdatedOnly
+    dirty_only = UpdatedOnly
+    Changes = UpdatedOnly
+    Updates = UpdatedOnly
+    OnlyChanged = UpdatedOnly
+    HostToClient = UpdatedOnly
+    Simple = UpdatedOnly
+    Complete = Full
+    AllData = Full
+    FullDetailSwitch = Full
+    FullWithCascadingLookups = Full
 End Enum
 
 Public Enum eOrderInvoiceType As Integer
@@ -1147,6 +1254,8 @@ Public Enum eEmailObjectType As Byte
     Address = 1
     Subject = 2
     Body = 3
+    EmailAddress = Address
+    EmailBody = Body
 End Enum
 
 Public Enum eSupplierInvoiceFileType As Byte
@@ -1640,6 +1749,11 @@ Public Enum eMailMessageType As Byte
     Reply = 2
     Forward = 3
     Incoming = 4
+    General = None
+    Email = InitialMessage
+    Outgoing = InitialMessage
+    ReplyTo = Reply
+    OutgoingForwarded = Forward
 End Enum
 
 Public Enum eMailMessageSearchType As Byte
@@ -1652,6 +1766,13 @@ Public Enum eMailMessageSearchType As Byte
     Draft = 6
     Junk = 7
     Trash = 8
+    Inbox = Incoming
+    Sent = OutgoingAll
+    Outbox = OutgoingReadyToSend
+    History = OutgoingSentSuccessfully
+    OutboxErrors = OutgoingSentWithError
+    Drafts = Draft
+    JunkMail = Junk
 End Enum
 
 Public Enum eResponseType As Integer
