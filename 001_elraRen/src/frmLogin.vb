@@ -575,6 +575,11 @@ Retrying:
         End If
     End Sub
 
+    Private Sub frmLogin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        IsDragging = True
+        ClickedPoint = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub frmLogin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If IsDragging Then
             Dim currentPosition As Point = Me.PointToScreen(New Point(e.X, e.Y))

@@ -64,6 +64,11 @@ Public Class frmPassword
         End Try
     End Sub
 
+    Private Sub frmLogin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        IsDragging = True
+        ClickedPoint = New Point(e.X, e.Y)
+    End Sub
+
     Private Sub frmLogin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If IsDragging = True Then
             Dim cpt As Point = Me.PointToScreen(New Point(e.X, e.Y))

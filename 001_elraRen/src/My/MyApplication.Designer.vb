@@ -18,7 +18,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.elraRen.SplashScreen1
+            Me.SplashScreen = Global.elraRen.frmSplash
         End Sub
     End Class
 End Namespace
