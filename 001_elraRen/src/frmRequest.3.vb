@@ -45,7 +45,7 @@ Partial Public Class frmRequest
         ' Each checkbox becomes one flag in a fixed order, e.g. "product~1,0,1".
         col.Add("product~" & If(chkProduct1.Checked, 1, 0) & "," & If(chkProduct2.Checked, 1, 0) & "," & If(chkProduct3.Checked, 1, 0))
 
-        col.Add("teareason~" & If(chkTea1.Checked, 1, 0) & "," & If(chkTea1.Checked, 1, 0) & "," & If(chkTea1.Checked, 1, 0) & "," & If(chkTea4.Checked, 1, 0))
+        col.Add("teareason~" & If(chkTea1.Checked, 1, 0) & "," & If(chkTea2.Checked, 1, 0) & "," & If(chkTea3.Checked, 1, 0) & "," & If(chkTea4.Checked, 1, 0))
 
         If Not cboPageview.SelectedItem Is Nothing Then col.Add("pageview~" & cboPageview.SelectedItem.DataValue)
         If Not cboBudget.SelectedItem Is Nothing Then col.Add("budget~" & cboBudget.SelectedItem.DataValue)

@@ -196,7 +196,7 @@ Partial Public Class frmRequest
                             ctrlError = cboSKU
                         End If
 
-                        If Not chkSellLater1.Checked AndAlso Not chkSellLater2.Checked AndAlso Not chkSellLater3.Checked AndAlso Not chkSellLater3.Checked Then
+                        If Not chkSellLater1.Checked AndAlso Not chkSellLater2.Checked AndAlso Not chkSellLater3.Checked AndAlso Not chkSellLater4.Checked Then
                             valError = True
                             lblSellLater.Appearance.BackColor = Color.LemonChiffon
                         Else
@@ -490,6 +490,104 @@ Partial Public Class frmRequest
     Private Sub txtEmail2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtEmail2.MouseDown
 
     End Sub
+
+    ''' <summary>
+    ''' Step 4: the billing fields are checked the way butNext checks the other steps, then the create
+    ''' request is sent and step 5 follows. A Nothing sender comes from the recover offer, which creates
+    ''' the store without a card on file, so no billing field is required then.
+    ''' </summary>
+    Private Sub butRequest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRequest.Click
+        Try
+            Dim valError As Boolean = False
+            Dim ctrlError As Control = Nothing
+
+            If sender IsNot Nothing Then
+                txtCompany_Leave(txtZip, System.EventArgs.Empty)
+                txtCompany_Leave(txtAddress1, System.EventArgs.Empty)
+                cboCountry_Leave(cboState, System.EventArgs.Empty)
+                cboCountry_Leave(cboCity, System.EventArgs.Empty)
+                cboCountry_Leave(cboCCName, System.EventArgs.Empty)
+                If Not chkAgree.Checked Then
+                    valError = True
+                    chkAgree.BackColor = Color.LemonChiffon
+                    ctrlError = chkAgree
+                Else
+                    chkAgree.BackColor = Color.Transparent
+                End If
+                If cboCCName.SelectedItem Is Nothing Then
+                    valError = True
+                    ctrlError = cboCCName
+                ElseIf txtCcNumber.Value Is Nothing OrElse txtCcNumber.Value.ToString.Trim = "" Then
+                    valError = True
+                    ctrlError = txtCcNumber
+                End If
+                If txtZip.Text.Trim = "" Then
+                    valError = True
+                    ctrlError = txtZip
+                End If
+                If cboState.SelectedItem Is Nothing Then
+                    valError = True
+                    ctrlError = cboState
+                End If
+                If cboCity.Text.Trim = "" Then
+                    valError = True
+                    ctrlError = cboCity
+                End If
+                If txtAddress1.Text.Trim = "" Then
+                    valError = True
+                    ctrlError = txtAddress1
+                End If
+            End If
+
+            If valError Then
+                MessageBox.Show("Please fill out all required fields before continue.", "Validation", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                If Not ctrlError Is Nothing Then
+                    Me.ActiveControl = ctrlError
+                    ctrlError.Focus()
+                End If
+                Exit Sub
+            End If
+
+            ' The request carries the IDs of the step 1 and 3 uploads, so a running upload ends first.
+            Do While bwUpload.IsBusy
+                Application.DoEvents()
+            Loop
+
+            Dim credential As New Credentials("000", "launcherRequest", _
+                New Uri(_parent.txtWebservice.Text & "/BELRAVELFeeder.asmx?sn=launcher&uid=0"))
+            ' Action 2 queues the store build; the reply starts with the seconds it is expected to take.
+            Dim results() As String = DirectCast(_parent.Config, Business.Config.ConfigManager) _
+                .UploadLauncherData(credential, CollectData(2))
+            remainingTime = TimeSpan.FromSeconds(Val(results(0)))
+            lblRemaining.Text = remainingTime.ToString("hh\:mm\:ss")
+
+            currentStep = 5
+            ScreenControl()
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Each second the estimate counts down, and the build is looked up again once QueueCheckSeconds
+    ''' have passed since the last look; the first tick looks at once. bwCheckQueue's completion ends
+    ''' the wait.
+    ''' </summary>
+    Private Sub tmrRemaining_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRemaining.Tick
+        Try
+            If remainingTime > TimeSpan.Zero Then remainingTime = remainingTime.Subtract(TimeSpan.FromSeconds(1))
+            lblRemaining.Text = remainingTime.ToString("hh\:mm\:ss")
+
+            If Not bwCheckQueue.IsBusy AndAlso Now.Subtract(lastQueueCheck).TotalSeconds >= QueueCheckSeconds Then
+                lastQueueCheck = Now
+                bwCheckQueue.RunWorkerAsync()
+            End If
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    Private Const QueueCheckSeconds As Integer = 10
 
     Private Sub butRecoverYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRecoverYes.Click
         Try
