@@ -252,6 +252,28 @@ Retrying:
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The user's components whose installed version, read under entryFolder\entryPointFolder, is older
+    ''' than the latest one the server has (or missing); an empty list when all are current.
+    ''' </summary>
+    Private Function LoadMenusForUpdate(ByVal User As ClientDomain.Business.Users.User) As ArrayList
+        Dim UpdatedMenus As New ArrayList
+        Dim ar As New System.Configuration.AppSettingsReader()
+        Dim EntryFolder As String = My.Application.Info.DirectoryPath & "\" & ar.GetValue("entryFolder", GetType(String)) & "\" & ar.GetValue("entryPointFolder", GetType(String))
+        AddMenusForUpdate(User.SelectedMenus.GetList, EntryFolder, UpdatedMenus)
+        Return UpdatedMenus
+    End Function
+
+    Private Sub AddMenusForUpdate(ByVal Menus As ArrayList, ByVal EntryFolder As String, ByVal UpdatedMenus As ArrayList)
+        For Each Menu As BELRAVEL.BELRAVELInterfaces.IUserMenu In Menus
+            If Menu.Path <> "" AndAlso Menu.LatestVersion <> "" Then
+                Dim LocalVersion As String = Menu.LocalVersion(EntryFolder)
+                If LocalVersion = "" OrElse New Version(LocalVersion) < New Version(Menu.LatestVersion) Then UpdatedMenus.Add(Menu)
+            End If
+            If Menu.ChildMenus IsNot Nothing Then AddMenusForUpdate(Menu.ChildMenus, EntryFolder, UpdatedMenus)
+        Next
+    End Sub
+
     Private Sub StartApp()
         Dim UpdatedMenus As ArrayList = LoadMenusForUpdate(usr)
         Dim t As Boolean = False
@@ -475,7 +497,7 @@ Retrying:
 
             Dim FxFile As String = ""
             If CmdLineArgs.Length > 1 Then
-                If IO.File.Exists(CmdLineArgs(1)) AndAlso Microsoft.VisualBasic.Right(CmdLineArgs(1), 3) = "belravel" Then
+                If IO.File.Exists(CmdLineArgs(1)) AndAlso Microsoft.VisualBasic.Right(CmdLineArgs(1), 8) = "belravel" Then
                     FxFile = CmdLineArgs(1)
                 End If
             End If
