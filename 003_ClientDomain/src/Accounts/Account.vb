@@ -81,7 +81,7 @@ Namespace Business.Accounts
         End Property
 
 
-        Public Property TypeID() As Integer
+        Public Property TypeID() As Integer Implements IAccount.TypeID
             Get
                 Return _typeID
             End Get

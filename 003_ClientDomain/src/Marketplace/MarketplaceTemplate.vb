@@ -50,6 +50,7 @@ Namespace Business.Marketplace
 
 
         Public Property ID As Integer Implements IMarketplaceTemplate.ID
+        Public Property isSystem As Boolean Implements IMarketplaceTemplate.isSystem
 
         Private _Name As String = ""
         Public Property Name As String Implements IMarketplaceTemplate.Name
@@ -82,7 +83,7 @@ Namespace Business.Marketplace
         ''' <summary>
         ''' Clears earlier errors and flags the object as validated before IsValid is read.
         ''' </summary>
-        Public Function Validate(ByVal Service As eMarketplaceService) As Boolean
+        Public Overloads Function Validate(ByVal Service As eMarketplaceService) As Boolean Implements IMarketplaceTemplate.Validate
             ResetErrors()
             _isValidated = True
             Return IsValid
@@ -98,7 +99,7 @@ Namespace Business.Marketplace
         ''' Writes RawHTML as it is and overwrites any existing file. A blank template saves the
         ''' service default.
         ''' </summary>
-        Public Function Save(ByVal Filename As String) As Boolean
+        Public Function Save(ByVal Filename As String) As Boolean Implements IMarketplaceTemplate.Save
             System.IO.File.WriteAllText(Filename, RawHTML)
             Return True
         End Function

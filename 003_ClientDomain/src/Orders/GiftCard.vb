@@ -70,7 +70,7 @@ Namespace Business.Orders
 
 
         Private _dependantOrders As Integer
-        Public ReadOnly Property DependantOrders As Integer
+        Public ReadOnly Property DependantOrders As Integer Implements IGiftCard.DependantOrders
             Get
                 Return _dependantOrders
             End Get
