@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 URL=http://127.0.0.1:8765/BELRAVELFeeder.asmx?wsdl
 answers() { curl -sf -o /dev/null "$URL"; }
 answers && exit 0
-dotnet build -nologo -v q FeederServer.vbproj >/dev/null
+dotnet build -nologo -v q FeederServer.vbproj
 MONO_IOMAP=all nohup mono bin/FeederServer.exe >bin/server.log 2>&1 &
 for _ in $(seq 60); do answers && exit 0; sleep 1; done
 echo "The feeder stand-in does not answer at $URL; see $(pwd)/bin/server.log" >&2
