@@ -28,7 +28,7 @@ Namespace EmailMarketing
          End Get
          Set(ByVal value As String)
             ' Convert.ToInt32 returns 0 for Nothing and throws on text that is not a whole number.
-            ID = Convert.ToInt32(value)
+            ID = System.Convert.ToInt32(value)
          End Set
       End Property
 
@@ -36,7 +36,7 @@ Namespace EmailMarketing
          Return True
       End Function
 
-      Public Property ID() As Integer Implements IResearchCampaign.ID, BELRAVEL.ISingleBase.ID
+      Public Property ID() As Integer Implements IResearchCampaign.ID
       ''' <summary>
       ''' Reads the child lists through their fields rather than their properties, so checking
       ''' dirtiness never creates empty lists.
@@ -130,7 +130,7 @@ Namespace EmailMarketing
          Get
             If NoSegment = False Then
                Dim Returnlist As New List(Of IResearchWebsite)
-               For Each w As IResearchWebsite In Websites.GetList
+               For Each w As IResearchWebsite In Me.Websites.GetList
                   If w.Status <> eStatus.Deleted Then
                      Returnlist.Add(w)
                   End If
@@ -140,7 +140,7 @@ Namespace EmailMarketing
                Dim Returnlist As New List(Of IResearchWebsite)
                Dim UniqueURLs As New HashSet(Of String)
                ' With no websites there is nothing to exclude, so the segment scan is skipped.
-               If Websites.GetList.Count > 0 Then
+               If Me.Websites.GetList.Count > 0 Then
                   For Each s As IResearchSegment In Segments.GetList
                      If SkipSegment Is Nothing OrElse SkipSegment.ID <> s.ID Then
                         If s.Rules.IsRefreshNeeded = False Then
@@ -149,7 +149,7 @@ Namespace EmailMarketing
                      End If
                   Next
                End If
-               For Each w As IResearchWebsite In Websites.GetList
+               For Each w As IResearchWebsite In Me.Websites.GetList
                   ' The URL is lowercased before the lookup, so it only matches segment URLs that
                   ' are stored in lowercase.
                   If UniqueURLs.Contains(w.URL.ToLower()) = False Then
@@ -173,7 +173,7 @@ Namespace EmailMarketing
          Return New ResearchSegmentList()
       End Function
 
-      Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaignList) Implements ISerializableBELRAVEL.ReadFrom
+      Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaignList) Implements IResearchCampaign.ReadFrom
          _parent = parent
 
          ' The read order must mirror WriteTo exactly: detail byte, both IDs, the full fields only
@@ -217,7 +217,7 @@ Namespace EmailMarketing
          Me.Segments.ReadFrom(br, Me)
       End Sub
 
-      Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements ISerializableBELRAVEL.WriteTo
+      Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IResearchCampaign.WriteTo
          bw.Write(CType(DetailLevel, Byte))
 
          bw.Write(_id)

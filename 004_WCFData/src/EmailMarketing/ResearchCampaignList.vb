@@ -11,7 +11,7 @@ Public Class ResearchCampaignList
 
     Protected all As New ArrayList
 
-    Public Function Count() As Long Implements MarshalByRefList.Count
+    Public Function Count() As Long Implements BELRAVELInterfaces.IResearchCampaignList.Count
 
         Return all.Count
 
@@ -23,13 +23,13 @@ Public Class ResearchCampaignList
 
     End Function
 
-    Public Function GetList() As System.Collections.ArrayList Implements MarshalByRefList.GetList
+    Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IResearchCampaignList.GetList
 
         Return all
 
     End Function
 
-    Public ReadOnly Property IsDirty() As Boolean Implements MarshalByRefList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVELInterfaces.IResearchCampaignList.IsDirty
         Get
             For Each x As BELRAVELInterfaces.IResearchCampaign In all
                 If x.IsDirty Then Return True
@@ -141,7 +141,7 @@ Public Class ResearchCampaignList
     ''' either removed, when it is marked deleted, or kept with its own data and only given the new
     ''' ID. Records with no match are appended.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVELInterfaces.IResearchCampaignList.ReadFrom
 
         Dim c1 As Integer = br.ReadInt32
         For c2 As Integer = 0 To c1 - 1

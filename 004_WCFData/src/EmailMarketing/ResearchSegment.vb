@@ -23,7 +23,7 @@ Public Class ResearchSegment
         End Get
         Set(ByVal value As String)
             ' Convert.ToInt32 throws on non-numeric text and turns Nothing into 0.
-            ID = Convert.ToInt32(value)
+            ID = System.Convert.ToInt32(value)
         End Set
     End Property
 
@@ -39,7 +39,7 @@ Public Class ResearchSegment
     Private _autoresponders As HashSet(Of Integer)
 
     Public Property ID As Integer Implements IResearchSegment.ID
-    Public ReadOnly Property IsBlackList As Boolean Implements IResearchSegment.IsBlackList
+    Public Property IsBlackList As Boolean Implements IResearchSegment.IsBlackList
 
     Public ReadOnly Property IsPrivateList As Boolean Implements IResearchSegment.IsPrivateList
         Get
@@ -192,7 +192,7 @@ Public Class ResearchSegment
     ''' Reads fields in exactly the order WriteTo writes them. Any change to one must be made to the
     ''' other.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResearchSegmentList)
+    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResearchSegmentList) Implements IResearchSegment.ReadFrom
         Me._Parent = parent
         Dim c As Integer
         Dim dl As eDetailLevel = CType(br.ReadByte(), eDetailLevel)
@@ -224,7 +224,7 @@ Public Class ResearchSegment
                 ' still kept in WebsiteIDs.
                 If Not _WebsiteIDs.Contains(ID) Then
                     WebsiteIDs.Add(ID)
-                    Dim w As IResearchWebsite = parent.Parent.Websites(ID)
+                    Dim w As IResearchWebsite = parent.Parent.Websites.Item(ID)
                     If Not w Is Nothing Then wlist.Add(w)
                 End If
             Next
@@ -251,7 +251,7 @@ Public Class ResearchSegment
 
     End Sub
 
-    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel)
+    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IResearchSegment.WriteTo
         bw.Write(CType(DetailLevel, Byte))
         bw.Write(_ID)
         bw.Write(_OldID)
@@ -309,7 +309,7 @@ Public Class ResearchSegment
 
     End Sub
 
-    Public Function Clone() As IResearchSegment
+    Public Function Clone() As IResearchSegment Implements IResearchSegment.Clone
         ' Deep copy through BinaryFormatter. Everything the segment references must be
         ' serializable, and constructors do not run on the copy.
         Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
@@ -467,7 +467,7 @@ Public Class ResearchSegment
     ''' Expects _Websites to exist already; the constructor does not create it. Does not mark the
     ''' segment Dirty.
     ''' </summary>
-    Public Sub Empty()
+    Public Sub Empty() Implements IResearchSegment.Empty
         _WebsiteIDs.Clear()
         _Websites.Clear()
     End Sub
@@ -476,7 +476,7 @@ Public Class ResearchSegment
     ''' Unlike Clone, this keeps the name, records the source ID in OldID, and builds through the
     ''' target list's NewSegment.
     ''' </summary>
-    Public Function Duplicate(parentList As IResearchSegmentList) As IResearchSegment
+    Public Function Duplicate(parentList As IResearchSegmentList) As IResearchSegment Implements IResearchSegment.Duplicate
         Dim newSegment As ResearchSegment = CType(parentList.NewSegment, ResearchSegment)
         newSegment.OldID = Me.ID
         newSegment.Name = Me.Name 'never a blacklist here

@@ -22,7 +22,7 @@ Public Class ResearchSegmentList
     Protected _parent As BELRAVELInterfaces.IResearchCampaign
 
 
-    Public Function Count() As Long Implements MarshalByRefList.Count
+    Public Function Count() As Long Implements BELRAVELInterfaces.IResearchSegmentList.Count
 
         Return all.Count
 
@@ -34,12 +34,12 @@ Public Class ResearchSegmentList
 
     End Function
 
-    Public Function GetList() As System.Collections.ArrayList Implements MarshalByRefList.GetList
+    Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IResearchSegmentList.GetList
 
         Return all
 
     End Function
-    Public ReadOnly Property IsDirty() As Boolean Implements MarshalByRefList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVELInterfaces.IResearchSegmentList.IsDirty
         Get
             For Each x As BELRAVELInterfaces.IResearchSegment In all
                 If x.IsDirty Then Return True
@@ -96,7 +96,7 @@ Public Class ResearchSegmentList
 
         Dim x As BELRAVELInterfaces.IResearchSegment = New ResearchSegment
         If BlackList Then
-            DirectCast(x, ResearchSegment)._IsBlackList = True
+            DirectCast(x, ResearchSegment).IsBlackList = True
             x.ID = -9999
             x.Name = "Black List"
         Else
@@ -147,7 +147,7 @@ Public Class ResearchSegmentList
     ''' Records are read into a detached segment and merged by OldID. A deleted local match is
     ''' removed, a live match takes only the new ID, and an unmatched record is appended.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVELInterfaces.IResearchCampaign)
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVELInterfaces.IResearchCampaign) Implements BELRAVELInterfaces.IResearchSegmentList.ReadFrom
 
         Dim c1 As Integer = br.ReadInt32
         For c2 As Integer = 0 To c1 - 1

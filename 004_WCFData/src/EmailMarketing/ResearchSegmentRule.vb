@@ -17,6 +17,12 @@ Namespace EmailMarketing
 
         End Sub
 
+        Private _id, _oldID, _columnId, _displayOrder As Integer
+        Private _condition As BELRAVEL.eEmailMarketingCondition
+        Private _LogicalOperator As BELRAVEL.eEmailMarketingLogicalLinkType
+        Private _value As String
+        Private _parent As BELRAVEL.BELRAVELInterfaces.IResearchSegmentRuleList
+
         Public Overrides Property UniqueKey() As String
             Get
                 Return ID.ToString()
@@ -223,7 +229,7 @@ Namespace EmailMarketing
         ''' string, display order and status. ReadFrom must read the fields in exactly this order
         ''' and with the same widths.
         ''' </summary>
-        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel)
+        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IResearchSegmentRule.WriteTo
             bw.Write(CByte(DetailLevel))
             bw.Write(_id)
             bw.Write(_oldID)
@@ -281,7 +287,7 @@ Namespace EmailMarketing
                             Return True
                         End If
                     ElseIf IsDate(fieldValue) AndAlso IsDate(condValue) Then
-                        If Convert.ToDateTime(fieldValue) > Convert.ToDateTime(condValue) Then
+                        If System.Convert.ToDateTime(fieldValue) > System.Convert.ToDateTime(condValue) Then
                             Return True
                         End If
                     Else
@@ -304,7 +310,7 @@ Namespace EmailMarketing
                             Return True
                         End If
                     ElseIf IsDate(fieldValue) AndAlso IsDate(condValue) Then
-                        If Convert.ToDateTime(fieldValue) >= Convert.ToDateTime(condValue) Then
+                        If System.Convert.ToDateTime(fieldValue) >= System.Convert.ToDateTime(condValue) Then
                             Return True
                         End If
                     Else
@@ -332,7 +338,7 @@ Namespace EmailMarketing
                             Return True
                         End If
                     ElseIf IsDate(fieldValue) AndAlso IsDate(condValue) Then
-                        If Convert.ToDateTime(fieldValue) < Convert.ToDateTime(condValue) Then
+                        If System.Convert.ToDateTime(fieldValue) < System.Convert.ToDateTime(condValue) Then
                             Return True
                         End If
                     Else
@@ -354,7 +360,7 @@ Namespace EmailMarketing
                             Return True
                         End If
                     ElseIf IsDate(fieldValue) AndAlso IsDate(condValue) Then
-                        If Convert.ToDateTime(fieldValue) <= Convert.ToDateTime(condValue) Then
+                        If System.Convert.ToDateTime(fieldValue) <= System.Convert.ToDateTime(condValue) Then
                             Return True
                         End If
                     Else

@@ -51,7 +51,7 @@ Public Class ResearchSegmentRuleList
 
     End Function
 
-    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.ISingleList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchSegmentRuleList.IsDirty
 
         Get
 
@@ -71,7 +71,7 @@ Public Class ResearchSegmentRuleList
     ''' Checks LocalStatus, while IsDirty checks Status. Delete sets both, so a deleted rule makes
     ''' both report True.
     ''' </summary>
-    Public ReadOnly Property IsRefreshNeeded() As Boolean Implements BELRAVEL.BELRAVELInterfaces.ISingleList.IsRefreshNeeded
+    Public ReadOnly Property IsRefreshNeeded() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchSegmentRuleList.IsRefreshNeeded
 
         Get
 
@@ -106,7 +106,7 @@ Public Class ResearchSegmentRuleList
     ''' -3 this returns -4; an empty list gives -1. Every entry must be a ResearchSegmentRule, or
     ''' the cast in the loop throws.
     ''' </summary>
-    Protected Friend Function GetNewID() As Integer Implements BELRAVEL.BELRAVELInterfaces.IResearchSegmentRuleList.GetNewID
+    Protected Friend Function GetNewID() As Integer
 
         Dim min As Integer = 0
 
@@ -174,7 +174,7 @@ Public Class ResearchSegmentRuleList
 
     Public Function RunRules(ByVal SourceSegment As IResearchSegment) As List(Of BELRAVELInterfaces.IResearchWebsite) Implements BELRAVELInterfaces.IResearchSegmentRuleList.RunRules
 
-        Dim websites As List(Of IResearchWebsite) = SourceSegment.Websites(False, False, SourceSegment)
+        Dim websites As List(Of IResearchWebsite) = SourceSegment.Websites(False, False)
         Dim newWebsites As New Dictionary(Of Integer, IResearchWebsite)
         Dim ruleGroups As List(Of List(Of IResearchSegmentRule)) = GetRuleGroups()
 
@@ -223,7 +223,7 @@ Public Class ResearchSegmentRuleList
             If Not PrivateList Is Nothing Then PrivateList.Rules.RunRules(True)
         End If
 
-        partialList = Parent.Parent.Parent.Websites(Not FullList)
+        partialList = Parent.Parent.Parent.Websites(Not FullList, Parent)
 
         For Each web As IResearchWebsite In partialList
             If Not BlackList Is Nothing AndAlso BlackList.WebsiteIDs.Contains(web.ID) Then Continue For
@@ -254,7 +254,7 @@ Public Class ResearchSegmentRuleList
     ''' removes that rule. A match that is not deleted takes the record's ID. A record with no match
     ''' is appended.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchSegment)
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchSegment) Implements IResearchSegmentRuleList.ReadFrom
 
         Dim cnt As Integer = br.ReadInt32()
 
@@ -280,7 +280,7 @@ Public Class ResearchSegmentRuleList
 
     End Sub
 
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.ISingleListSerialize.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IResearchSegmentRuleList.WriteTo
 
         Dim templist As ArrayList
 

@@ -22,7 +22,7 @@ Namespace EmailMarketing
                 Return ID.ToString
             End Get
             Set(ByVal value As String)
-                ID = Convert.ToInt32(value)
+                ID = System.Convert.ToInt32(value)
             End Set
         End Property
 
@@ -554,7 +554,7 @@ Namespace EmailMarketing
             ownerColumns.Add(columnList("Email 5"))
         End Sub
 
-        Public ReadOnly Property Columns() As Dictionary(Of String, Integer)
+        Public ReadOnly Property Columns() As Dictionary(Of String, Integer) Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsite.Columns
             'Dictionary of columns and the associated location of the column, Displayed Columns
             Get
                 If columnList.Count = 0 Then
@@ -564,7 +564,7 @@ Namespace EmailMarketing
             End Get
         End Property
 
-        Public ReadOnly Property DataColumns() As Dictionary(Of String, String)
+        Public ReadOnly Property DataColumns() As Dictionary(Of String, String) Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsite.DataColumns
             'Dictionary of columns and the associated name of the data field
             Get
                 ' This tests columnList, not dataColumnList. PopulateColumns fills both in one
@@ -580,7 +580,7 @@ Namespace EmailMarketing
         ''' ownerColumns is filled only by PopulateColumns, so this returns False for every ID until
         ''' Columns or DataColumns has been read.
         ''' </summary>
-        Public ReadOnly Property IsOwnerColumn(ByVal ID As Integer) As Boolean
+        Public ReadOnly Property IsOwnerColumn(ByVal ID As Integer) As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsite.IsOwnerColumn
             Get
                 Return ownerColumns.Contains(ID)
             End Get

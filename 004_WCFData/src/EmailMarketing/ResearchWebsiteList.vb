@@ -51,7 +51,7 @@ Public Class ResearchWebsiteList
         Return all.Values.ToArray
     End Function
 
-    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.ISingleList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsiteList.IsDirty
         Get
             For Each x As IResearchWebsite In all.Values
                 If x.IsDirty Then Return True
@@ -137,7 +137,7 @@ Public Class ResearchWebsiteList
     ''' Merges saved records by OldID. A match marked Deleted is dropped from both indexes.
     ''' Otherwise the ID index moves to the new ID.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaign) Implements ISingleListSerialize.ReadFrom
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaign) Implements IResearchWebsiteList.ReadFrom
 
         Dim cnt As Integer = br.ReadInt32
 
@@ -181,7 +181,7 @@ Public Class ResearchWebsiteList
 
     End Sub
 
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.ISingleListSerialize.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IResearchWebsiteList.WriteTo
 
         Dim templist As List(Of IResearchWebsite)
 

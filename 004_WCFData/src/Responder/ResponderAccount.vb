@@ -115,7 +115,7 @@ Namespace Responder
     ''' <summary>
     ''' Reads responder from binary stream
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResponderCampaign) Implements IReadWriteBinary.ReadFrom
+    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResponderCampaign) Implements IResponderAccount.ReadFrom
       _parent = parent
       ' The read order must match WriteTo field for field. Detail level 0 carries only the two IDs
       ' and Status.
@@ -158,7 +158,7 @@ Namespace Responder
     ''' <summary>
     ''' Writes responder to binary stream
     ''' </summary>
-    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IReadWriteBinary.WriteTo
+    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IResponderAccount.WriteTo
       ' The field order here is the binary format ReadFrom expects. Adding, removing or reordering
       ' a field breaks previously stored data.
       bw.Write(CByte(DetailLevel))

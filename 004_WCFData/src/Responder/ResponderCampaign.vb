@@ -459,7 +459,7 @@ Public Class ResponderCampaign
         E.Parent = Me
         Return E
     End Function
-    Public Overridable Function NewEvent(R As DataRow) As IResponderEvent
+    Public Overridable Function NewEvent(R As DataRow) As IResponderEvent Implements IResponderCampaign.NewEvent
         Dim E As New ResponderEvent(R, Me)
         Return E
     End Function
