@@ -134,7 +134,7 @@ Public Class ResearchSegmentList
         Get
             For Each x As BELRAVELInterfaces.IResearchSegment In all
                 If x.Status <> eStatus.Deleted Then
-                    If x.IsBlackList Then Return x
+                    If x.IsPrivateList Then Return x
                 End If
             Next
             Return Nothing

@@ -216,9 +216,9 @@ Namespace EmailMarketing
                 _value = br.ReadString()
                 _displayOrder = br.ReadInt32()
                 Status = br.ReadInt32()
-                LoadState = eState.Partial
-            Else
                 LoadState = eState.FullyLoaded
+            Else
+                LoadState = eState.Partial
             End If
         End Sub
 

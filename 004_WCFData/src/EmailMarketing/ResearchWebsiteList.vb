@@ -278,8 +278,7 @@ Public Class ResearchWebsiteList
 
                 Else
                     ' Check to see if this URL already exists in any other campaign
-                    For Each subCamp As IResearchCampaign In campaigns
-                        If subCamp.Status <> eStatus.Deleted AndAlso Not subCamp.Websites.IsWebsiteExists(strURL) Then
+                    If Not campaigns.Cast(Of IResearchCampaign).Any(Function(subCamp) subCamp.Status <> eStatus.Deleted AndAlso subCamp.Websites.IsWebsiteExists(strURL)) Then
                             ' This is unique for this campaign.  Add it
                             Dim tmp As IResearchWebsite
 
@@ -304,8 +303,7 @@ Public Class ResearchWebsiteList
                             ' Add to the list of websites
                             all.Add(tmp.URL, tmp)
                             dictAll.Add(tmp.ID, tmp)
-                        End If
-                    Next
+                    End If
                 End If
 
                 ' Set for every row that parses, whether or not a website was added.
@@ -384,8 +382,7 @@ Public Class ResearchWebsiteList
 
                 Else
                     ' Check to see if this URL already exists in any other campaign
-                    For Each subCamp As IResearchCampaign In campaigns
-                        If subCamp.Status <> eStatus.Deleted AndAlso Not subCamp.Websites.IsWebsiteExists(strURL) Then
+                    If Not campaigns.Cast(Of IResearchCampaign).Any(Function(subCamp) subCamp.Status <> eStatus.Deleted AndAlso subCamp.Websites.IsWebsiteExists(strURL)) Then
                             ' This is unique for this campaign.  Add it
                             Dim tmp As IResearchWebsite
 
@@ -410,8 +407,7 @@ Public Class ResearchWebsiteList
                             ' Add to the list of websites
                             all.Add(tmp.URL, tmp)
                             dictAll.Add(tmp.ID, tmp)
-                        End If
-                    Next
+                    End If
                 End If
 
                 Me.Parent.LastDomainAdded = Now
