@@ -135,8 +135,8 @@ Namespace Responder
         _fname = br.ReadString
         _lname = br.ReadString
         _forcedAction = br.ReadBoolean
-        ' Records are appended to EmailStats, not replacing it, so it should be empty before
-        ' reading.
+        ' The stream's records replace EmailStats, including the blank entries a new account has.
+        EmailStats.Clear()
         Dim cnt As Integer = br.ReadInt32
         If cnt > 0 Then
           For i = 0 To cnt - 1
@@ -224,20 +224,20 @@ Namespace Responder
     Private _startDate As Date
     Public Property endDate As Date Implements IResponderAccount.endDate
       Get
-        Return _startDate
+        Return _endDate
       End Get
       Set(ByVal value As Date)
-        _startDate = value
+        _endDate = value
         Status = eStatus.Modified
       End Set
     End Property
     Private _endDate As Date
     Public Property startDate As Date Implements IResponderAccount.startDate
       Get
-        Return _endDate
+        Return _startDate
       End Get
       Set(ByVal value As Date)
-        _endDate = value
+        _startDate = value
         Status = eStatus.Modified
       End Set
     End Property

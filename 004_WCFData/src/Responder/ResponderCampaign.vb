@@ -464,20 +464,20 @@ Public Class ResponderCampaign
         Return E
     End Function
     ''' <summary>
-    ''' Sums clickcount over all activity rows. Val turns null or non-numeric text into 0, and CInt
+    ''' Sums clickcount over the activity rows of T. Val turns null or non-numeric text into 0, and CInt
     ''' rounds fractional values.
     ''' </summary>
     Public Function EmailClicks(ByVal T As IResponderEmailTemplate) As Integer Implements IResponderCampaign.EmailClicks
         Dim iSum As Integer = 0
-        For Each R As DataRow In Activity
+        For Each R As DataRow In Activity.FindAll(Function(x) ConvertNumeric(x("templateID")) = T.ID)
             iSum += CInt(Val(R("clickcount").ToString))
         Next
         Return iSum
     End Function
     Public Function EmailEngagement(ByVal T As IResponderEmailTemplate) As Double Implements IResponderCampaign.EmailEngagement
         Dim dSum As Double = 0
-        For Each R As DataRow In Activity
-            dSum += Val(R("clickcount").ToString)
+        For Each R As DataRow In Activity.FindAll(Function(x) ConvertNumeric(x("templateID")) = T.ID)
+            dSum += Val(R("engagement").ToString)
         Next
         Return dSum
     End Function
@@ -487,7 +487,7 @@ Public Class ResponderCampaign
     ''' </summary>
     Public Function EmailOpened(ByVal T As IResponderEmailTemplate) As Integer Implements IResponderCampaign.EmailOpened
         Dim iOpened As Integer = 0
-        For Each R As DataRow In Activity
+        For Each R As DataRow In Activity.FindAll(Function(x) ConvertNumeric(x("templateID")) = T.ID)
             If R("openedDate") IsNot DBNull.Value Then
                 If CDate(R("openedDate")) > #1/1/2000# Then iOpened += 1
             End If
@@ -499,7 +499,7 @@ Public Class ResponderCampaign
     ''' </summary>
     Public Function EmailSent(ByVal T As IResponderEmailTemplate) As Integer Implements IResponderCampaign.EmailSent
         Dim iSent As Integer = 0
-        For Each R As DataRow In Activity
+        For Each R As DataRow In Activity.FindAll(Function(x) ConvertNumeric(x("templateID")) = T.ID)
             If R("sentDate") IsNot DBNull.Value Then
                 If CDate(R("sentDate")) > #1/1/2000# Then iSent += 1
             End If

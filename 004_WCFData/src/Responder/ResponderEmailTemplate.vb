@@ -252,7 +252,7 @@ Public Class ResponderEmailTemplate
     ''' </summary>
     Function GetWordCount() As Integer Implements BELRAVELInterfaces.IResponderEmailTemplate.GetWordCount
         Dim wCount = 0
-        Dim rx As New Regex("[\w\d]*")
+        Dim rx As New Regex("[\w\d]+")
         If Not String.IsNullOrEmpty(_Subject) Then
             wCount += rx.Matches(_Subject).Count
         End If
