@@ -51,7 +51,7 @@ Public Class ResearchWebsiteList
         Return all.Values.ToArray
     End Function
 
-    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.ISingleList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsiteList.IsDirty
         Get
             For Each x As IResearchWebsite In all.Values
                 If x.IsDirty Then Return True
@@ -137,7 +137,7 @@ Public Class ResearchWebsiteList
     ''' Merges saved records by OldID. A match marked Deleted is dropped from both indexes.
     ''' Otherwise the ID index moves to the new ID.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaign) Implements ISingleListSerialize.ReadFrom
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IResearchCampaign) Implements IResearchWebsiteList.ReadFrom
 
         Dim cnt As Integer = br.ReadInt32
 
@@ -181,7 +181,7 @@ Public Class ResearchWebsiteList
 
     End Sub
 
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.ISingleListSerialize.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IResearchWebsiteList.WriteTo
 
         Dim templist As List(Of IResearchWebsite)
 
@@ -278,8 +278,7 @@ Public Class ResearchWebsiteList
 
                 Else
                     ' Check to see if this URL already exists in any other campaign
-                    For Each subCamp As IResearchCampaign In campaigns
-                        If subCamp.Status <> eStatus.Deleted AndAlso Not subCamp.Websites.IsWebsiteExists(strURL) Then
+                    If Not campaigns.Cast(Of IResearchCampaign).Any(Function(subCamp) subCamp.Status <> eStatus.Deleted AndAlso subCamp.Websites.IsWebsiteExists(strURL)) Then
                             ' This is unique for this campaign.  Add it
                             Dim tmp As IResearchWebsite
 
@@ -304,8 +303,7 @@ Public Class ResearchWebsiteList
                             ' Add to the list of websites
                             all.Add(tmp.URL, tmp)
                             dictAll.Add(tmp.ID, tmp)
-                        End If
-                    Next
+                    End If
                 End If
 
                 ' Set for every row that parses, whether or not a website was added.
@@ -384,8 +382,7 @@ Public Class ResearchWebsiteList
 
                 Else
                     ' Check to see if this URL already exists in any other campaign
-                    For Each subCamp As IResearchCampaign In campaigns
-                        If subCamp.Status <> eStatus.Deleted AndAlso Not subCamp.Websites.IsWebsiteExists(strURL) Then
+                    If Not campaigns.Cast(Of IResearchCampaign).Any(Function(subCamp) subCamp.Status <> eStatus.Deleted AndAlso subCamp.Websites.IsWebsiteExists(strURL)) Then
                             ' This is unique for this campaign.  Add it
                             Dim tmp As IResearchWebsite
 
@@ -410,8 +407,7 @@ Public Class ResearchWebsiteList
                             ' Add to the list of websites
                             all.Add(tmp.URL, tmp)
                             dictAll.Add(tmp.ID, tmp)
-                        End If
-                    Next
+                    End If
                 End If
 
                 Me.Parent.LastDomainAdded = Now

@@ -115,7 +115,7 @@ Namespace Responder
     ''' <summary>
     ''' Reads responder from binary stream
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResponderCampaign) Implements IReadWriteBinary.ReadFrom
+    Public Sub ReadFrom(ByVal br As IO.BinaryReader, parent As IResponderCampaign) Implements IResponderAccount.ReadFrom
       _parent = parent
       ' The read order must match WriteTo field for field. Detail level 0 carries only the two IDs
       ' and Status.
@@ -135,8 +135,8 @@ Namespace Responder
         _fname = br.ReadString
         _lname = br.ReadString
         _forcedAction = br.ReadBoolean
-        ' Records are appended to EmailStats, not replacing it, so it should be empty before
-        ' reading.
+        ' The stream's records replace EmailStats, including the blank entries a new account has.
+        EmailStats.Clear()
         Dim cnt As Integer = br.ReadInt32
         If cnt > 0 Then
           For i = 0 To cnt - 1
@@ -158,7 +158,7 @@ Namespace Responder
     ''' <summary>
     ''' Writes responder to binary stream
     ''' </summary>
-    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IReadWriteBinary.WriteTo
+    Public Sub WriteTo(ByVal bw As IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IResponderAccount.WriteTo
       ' The field order here is the binary format ReadFrom expects. Adding, removing or reordering
       ' a field breaks previously stored data.
       bw.Write(CByte(DetailLevel))
@@ -224,20 +224,20 @@ Namespace Responder
     Private _startDate As Date
     Public Property endDate As Date Implements IResponderAccount.endDate
       Get
-        Return _startDate
+        Return _endDate
       End Get
       Set(ByVal value As Date)
-        _startDate = value
+        _endDate = value
         Status = eStatus.Modified
       End Set
     End Property
     Private _endDate As Date
     Public Property startDate As Date Implements IResponderAccount.startDate
       Get
-        Return _endDate
+        Return _startDate
       End Get
       Set(ByVal value As Date)
-        _endDate = value
+        _startDate = value
         Status = eStatus.Modified
       End Set
     End Property
