@@ -36,7 +36,7 @@ Namespace Lookup
         ''' mirrored there. The detail level goes first so the reader can tell whether a state block
         ''' follows.
         ''' </summary>
-        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.ICountry.WriteTo
             Dim i As Integer
             bw.Write(CByte(DetailLevel))
             ' BinaryWriter cannot write Nothing as a string, so missing text is written as an
@@ -122,7 +122,7 @@ Namespace Lookup
         ''' Reads what WriteTo wrote, in the same order. The detail level comes from the stream, not
         ''' from the caller, so the reader follows whatever level the writer used.
         ''' </summary>
-        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVEL.BELRAVELInterfaces.ICountry.ReadFrom
             Dim DetailLevel As BELRAVEL.eDetailLevel = CType(br.ReadByte, BELRAVEL.eDetailLevel)
             scountryCode = br.ReadString
             scountryName = br.ReadString
@@ -362,7 +362,7 @@ Namespace Lookup
         ''' </summary>
         ''' <param name="PostalCode"></param>
         ''' <returns></returns>
-        Public Overridable Function FindCitiesByPostalCode(ByVal PostalCode As String) As String()
+        Public Overridable Function FindCitiesByPostalCode(ByVal PostalCode As String) As String() Implements BELRAVEL.BELRAVELInterfaces.ICountry.FindCitiesByPostalCode
 
             ' Rebuilds the lookup on every call. Apart from the CA trim, the key is used as given,
             ' so it must already match the lowercased, shortened form stored in the lookup.
@@ -607,7 +607,7 @@ Namespace Lookup
         ''' international 16. For example, ground plus next day gives 9. The detail level and status
         ''' are not written, so the rule always takes exactly one byte.
         ''' </summary>
-        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IShippingRule.WriteTo
             Dim bval As Byte = 0
             bval += If(_AllowGround, 1, 0)
             bval += If(_Allow3Day, 2, 0)
@@ -620,7 +620,7 @@ Namespace Lookup
         ''' Sets the fields directly, so reading does not mark the rule Updated. Bits above 16 are
         ''' ignored.
         ''' </summary>
-        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVEL.BELRAVELInterfaces.IShippingRule.ReadFrom
             Dim bval As Byte
             bval = br.ReadByte
             _AllowGround = If((bval And 1) = 0, False, True)
@@ -734,7 +734,7 @@ Namespace Lookup
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property IsDirtyLocal() As Boolean Implements BELRAVEL.ISingleBase.IsDirtyLocal
+        Public ReadOnly Property IsDirtyLocal() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IShippingRule.IsDirtyLocal
             Get
                 Return LocalStatus <> BELRAVEL.eStatus.OK
             End Get

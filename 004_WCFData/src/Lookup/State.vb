@@ -20,7 +20,7 @@ Namespace Lookup
         ''' Writes the fields in the exact order ReadFrom reads them. The country code is not
         ''' written, because ReadFrom takes it from the parent country.
         ''' </summary>
-        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IState.WriteTo
             Dim i As Integer
             bw.Write(CByte(DetailLevel))
             If String.IsNullOrEmpty(_Abbr) Then
@@ -72,7 +72,7 @@ Namespace Lookup
         ''' Parent is set first because every zip read below receives it. country must not be
         ''' Nothing, since its code is read at once.
         ''' </summary>
-        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal country As BELRAVEL.BELRAVELInterfaces.ICountry)
+        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal country As BELRAVEL.BELRAVELInterfaces.ICountry) Implements BELRAVEL.BELRAVELInterfaces.IState.ReadFrom
             Me.Parent = country
             Dim DetailLevel As BELRAVEL.eDetailLevel = CType(br.ReadByte, BELRAVEL.eDetailLevel)
             _Abbr = br.ReadString

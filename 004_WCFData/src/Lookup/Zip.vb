@@ -21,7 +21,7 @@ Partial Public Class Zip
     ''' city count and names unless NamesOnly, then status. Country and state are not written; the
     ''' reader supplies them.
     ''' </summary>
-    Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+    Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IZip.WriteTo
         bw.Write(CByte(DetailLevel))
         bw.Write(sZip)
         bw.Write(dblLat)
@@ -38,7 +38,7 @@ Partial Public Class Zip
         bw.Write(CInt(Status))
     End Sub
 
-    Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal country As BELRAVEL.BELRAVELInterfaces.ICountry, ByVal state As BELRAVEL.BELRAVELInterfaces.IState)
+    Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal country As BELRAVEL.BELRAVELInterfaces.ICountry, ByVal state As BELRAVEL.BELRAVELInterfaces.IState) Implements BELRAVEL.BELRAVELInterfaces.IZip.ReadFrom
         Parent = state
         ' The detail level comes from the stream, not the caller, so a record written with
         ' NamesOnly reads back with no cities.
@@ -63,7 +63,7 @@ Partial Public Class Zip
         Status = br.ReadInt32
     End Sub
 
-    Public Overrides Property UniqueKey As String Implements BELRAVEL.BELRAVELInterfaces.IUniqueLookup.UniqueKey
+    Public Overrides Property UniqueKey As String
         Get
             Return sZip
         End Get

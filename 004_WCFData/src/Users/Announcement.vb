@@ -90,7 +90,7 @@ Namespace Users
 
     Property Parent() As BELRAVELInterfaces.IAnnouncementList Implements BELRAVELInterfaces.IAnnouncement.Parent
 
-    Public Overrides Function ToString() As String Implements BELRAVELInterfaces.IAnnouncement.ToString
+    Public Overrides Function ToString() As String
         ' A Nothing Title compares equal to "" here, so untitled announcements fall back to the
         ' first 40 characters of Message.
         If Title <> "" Then Return Title
@@ -126,6 +126,20 @@ Namespace Users
         Me._id = br.ReadInt32
         ' Status is a single byte here, not an Int32 as in the responder records.
         Me.Status = br.ReadByte
+    End Sub
+
+    ''' <summary>
+    ''' Writes what ReadFrom reads, in the same order; the ID fills both of its slots.
+    ''' </summary>
+    Sub WriteTo(ByVal bw As BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IAnnouncement.WriteTo
+        bw.Write(ID)
+        bw.Write(UniqueKey)
+        bw.Write(_createDate.ToBinary)
+        bw.Write(If(_message, ""))
+        bw.Write(If(_title, ""))
+        bw.Write(_viewDate.ToBinary)
+        bw.Write(ID)
+        bw.Write(CByte(Status))
     End Sub
 End Class
 End Namespace

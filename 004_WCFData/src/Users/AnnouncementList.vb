@@ -87,7 +87,7 @@ Namespace Users
         ''' Layout is an Int32 count, then each announcement in list order; this must match
         ''' ReadFrom.
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IAnnouncementList.WriteTo
             bw.Write(all.Count)
             For Each item As IAnnouncement In all
                 item.WriteTo(bw, DetailLevel)
@@ -99,7 +99,7 @@ Namespace Users
         ''' The parent is stored first, so it is already in place before any announcement is read;
         ''' entries are appended without clearing the list.
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IUser)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IUser) Implements IAnnouncementList.ReadFrom
             _user = parent
             Dim count As Integer = br.ReadInt32()
 

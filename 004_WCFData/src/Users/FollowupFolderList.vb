@@ -132,7 +132,7 @@ Namespace Users
         ''' Layout is an Int32 count, then each folder in list order; ReadFrom expects exactly this
         ''' layout.
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IFollowupFolderList.WriteTo
             bw.Write(all.Count)
             For Each item As IFollowupFolder In all
                 item.WriteTo(bw, DetailLevel)
@@ -143,7 +143,7 @@ Namespace Users
         ''' <summary>
         ''' Folders read here are appended to any already held; the list is not cleared first.
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IUser)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As IUser) Implements IFollowupFolderList.ReadFrom
             Dim count As Integer = br.ReadInt32()
 
             For i As Integer = 0 To count - 1

@@ -174,7 +174,7 @@ Namespace Users
         ''' Layout is the count, then each follow-up, then the loaded flag. The flag must stay last
         ''' because ReadFrom reads it only after all the items.
         ''' </summary>
-        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel)
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IFollowupList.WriteTo
             bw.Write(all.Count)
 			For Each item As Followup In all
 				item.WriteTo(bw, DetailLevel)
@@ -182,7 +182,7 @@ Namespace Users
             bw.Write(_loaded)
         End Sub
 
-        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVELInterfaces.IFollowupList.ReadFrom
             Dim cnt As Integer = br.ReadInt32
             For i As Integer = 0 To cnt - 1
                 Dim item As New Followup

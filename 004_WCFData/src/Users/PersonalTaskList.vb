@@ -40,7 +40,7 @@ Namespace Users
         ''' Builds a new list without the entries whose status equals OmitStatus, so changes to the
         ''' result do not touch this list. Every entry must be a PersonalTask.
         ''' </summary>
-        Public Function GetList(ByVal OmitStatus As eStatus) As System.Collections.ArrayList
+        Public Function GetList(ByVal OmitStatus As eStatus) As System.Collections.ArrayList Implements BELRAVELInterfaces.IPersonalTaskList.GetList
             Dim array As ArrayList = New ArrayList()
 
             For Each item As PersonalTask In all
@@ -141,7 +141,7 @@ Namespace Users
 		''' <summary>
 		''' Layout is an Int32 count followed by each task; ReadFrom reads in the same order.
 		''' </summary>
-		Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel)
+		Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IPersonalTaskList.WriteTo
 			bw.Write(all.Count)
 			For Each item As PersonalTask In all
 				item.WriteTo(bw, DetailLevel)
@@ -152,7 +152,7 @@ Namespace Users
 		''' Items are not added to the list here; each one only receives this list through its
 		''' ReadFrom. A count of zero or less reads nothing more.
 		''' </summary>
-		Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+		Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVELInterfaces.IPersonalTaskList.ReadFrom
 			Dim cnt As Integer = br.ReadInt32
 			For i As Integer = 0 To cnt - 1
 				Dim item As New PersonalTask

@@ -43,7 +43,7 @@ Namespace Users
         End Property
 
         ' Implements BELRAVELInterfaces.IScreenshot.CaptureScreen
-        Public Overridable Function CaptureScreen() As Byte() Implements BELRAVELInterfaces.IScreenshot.CaptureScreen
+        Public Overridable Function CaptureScreen() As Byte()
             Return Nothing
         End Function
 

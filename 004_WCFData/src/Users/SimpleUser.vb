@@ -40,12 +40,12 @@ Namespace Users
         ''' Layout is an Int32 ID and then the username; DetailLevel is ignored. A username of
         ''' Nothing makes BinaryWriter throw.
         ''' </summary>
-        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel)
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.ISimpleUser.WriteTo
             bw.Write(_id)
             bw.Write(_username)
         End Sub
 
-        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVELInterfaces.ISimpleUser.ReadFrom
             _id = br.ReadInt32
             _username = br.ReadString
         End Sub

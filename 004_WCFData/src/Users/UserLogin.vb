@@ -347,6 +347,30 @@ Namespace Users
             Me.Status = br.ReadByte
         End Sub
 
+        ''' <summary>
+        ''' Writes what ReadFrom reads, in the same order. A task with no folder writes an empty
+        ''' folder record (ID 0), and the creation date fills both of its slots.
+        ''' </summary>
+        Public Overridable Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IPersonalTask.WriteTo
+            bw.Write(_taskID)
+            bw.Write(_oldID)
+            bw.Write(If(_Creator Is Nothing, 0, _Creator.ID))
+            bw.Write(If(_Creator Is Nothing, "", If(_Creator.Username, "")))
+            Dim fld As IFollowupFolder = If(_folder, New WCFData.FollowupFolder)
+            fld.WriteTo(bw, DetailLevel)
+            bw.Write(If(_title, ""))
+            bw.Write(If(_message, ""))
+            bw.Write(_createDate.ToBinary)
+            bw.Write(_completeDate.ToBinary)
+            bw.Write(_remindDate.ToBinary)
+            bw.Write(_startDate.ToBinary)
+            bw.Write(_createDate.ToBinary)
+            bw.Write(_ticketID)
+            bw.Write(_ticketID)
+            bw.Write(_ticketTaskID)
+            bw.Write(CByte(Status))
+        End Sub
+
     End Class
 
     <Serializable()> _
@@ -413,11 +437,15 @@ Namespace Users
         ''' Reads in the order ID, name, level, status. The level is stored as a single byte, so its
         ''' value must fit in 0 to 255.
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements IUserAccessLevel.ReadFrom
             Me._id = br.ReadInt32
             Me._name = br.ReadString
             Me._level = br.ReadByte
             Me.Status = br.ReadByte
+        End Sub
+
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IUserAccessLevel.WriteTo
+            Throw New NotSupportedException
         End Sub
 
     End Class
@@ -744,7 +772,7 @@ Namespace Users
         ''' Reads the 14 values in the order WriteTo writes them. Backing fields are set directly,
         ''' so loading does not mark the object Dirty.
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements IUserLoginAccess.ReadFrom
             Me.SunStart = Date.FromBinary(br.ReadInt64)
             Me.SunEnd = Date.FromBinary(br.ReadInt64)
             Me.MonStart = Date.FromBinary(br.ReadInt64)
@@ -875,6 +903,18 @@ Namespace Users
             Me._publicIP = br.ReadString
             Me._SessionID = br.ReadString
             Me.Status = br.ReadByte
+        End Sub
+
+        ''' <summary>
+        ''' Writes what ReadFrom reads, in the same order.
+        ''' </summary>
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As eDetailLevel) Implements IUserLoginHistory.WriteTo
+            bw.Write(_LoginDate.ToBinary)
+            bw.Write(_LogoffDate.ToBinary)
+            bw.Write(If(_localIP, ""))
+            bw.Write(If(_publicIP, ""))
+            bw.Write(If(_SessionID, ""))
+            bw.Write(CByte(Status))
         End Sub
 
     End Class

@@ -86,14 +86,14 @@ Namespace Users
 		''' <summary>
 		''' Layout is an Int32 count followed by each entry; ReadFrom reads in the same order.
 		''' </summary>
-		Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel)
+		Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IUserLoginHistoryList.WriteTo
 			bw.Write(_LoginHistoryList.Count)
 			For Each item As BELRAVEL.BELRAVELInterfaces.IUserLoginHistory In _LoginHistoryList
 				item.WriteTo(bw, DetailLevel)
 			Next
 		End Sub
 
-		Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IUser)
+		Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IUser) Implements BELRAVEL.BELRAVELInterfaces.IUserLoginHistoryList.ReadFrom
 			' Entries are appended to the existing ones, each receiving this list as its owner; a
 			' count of zero or less adds nothing.
 			Dim cnt As Integer = br.ReadInt32

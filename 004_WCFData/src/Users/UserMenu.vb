@@ -113,7 +113,7 @@ Namespace Users
                 Return False
             End Get
         End Property
-        Public Overridable Function Clone() As BELRAVELInterfaces.IUserMenu
+        Public Overridable Function Clone() As BELRAVELInterfaces.IUserMenu Implements BELRAVELInterfaces.IUserMenu.Clone
             Return Nothing
         End Function
 
@@ -158,7 +158,11 @@ Namespace Users
         End Property
         Private _shortcuts As New ArrayList
 
-        Public Sub ReadFrom(br As System.IO.BinaryReader, parent As BELRAVELInterfaces.IUserMenu, root As BELRAVELInterfaces.IUserMenuList)
+        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetatilLevel As BELRAVEL.eDetailLevel) Implements BELRAVELInterfaces.IUserMenu.WriteTo
+            Throw New NotSupportedException
+        End Sub
+
+        Public Sub ReadFrom(br As System.IO.BinaryReader, parent As BELRAVELInterfaces.IUserMenu, root As BELRAVELInterfaces.IUserMenuList) Implements BELRAVELInterfaces.IUserMenu.ReadFrom
             ' Layout: detail level, then a flag byte where bits 1, 2, 4 and 8 mark Category1,
             ' Category2, DefaultAccessLevel and the image as present.
             Dim lvl As BELRAVEL.eDetailLevel = br.ReadByte

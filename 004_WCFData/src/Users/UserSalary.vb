@@ -54,11 +54,15 @@ Namespace Users
         ''' Fields are written directly, so reading neither resets StartDate nor marks the record
         ''' Dirty; the stored Status byte is applied last.
         ''' </summary>
-        Public Sub ReadFrom(br As System.IO.BinaryReader)
+        Public Sub ReadFrom(br As System.IO.BinaryReader) Implements BELRAVELInterfaces.IUserSalary.ReadFrom
             _HourlyRate = br.ReadSingle
             _hourlyWorkRate = br.ReadSingle
             _StartDate = Date.FromBinary(br.ReadInt64)
             Status = br.ReadByte
+        End Sub
+
+        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As eDetailLevel) Implements BELRAVELInterfaces.IUserSalary.WriteTo
+            Throw New NotSupportedException
         End Sub
     End Class
 End Namespace
