@@ -146,10 +146,10 @@ Public MustInherit Class SingleBase
         If Mask.IndexOf("x") > 0 Then
             We = Phone.Replace("-", "").Replace(".", "").Trim
             Be = Left(Mask, Mask.IndexOf("x")).Replace("(", "").Replace(")", "").Replace(" ", "").Replace("-", "")
-            Et = Left(Phone, Be.Length)
+            Et = Left(We, Be.Length)
             Ph = String.Format("{0:###-###-####}", Val(Et))
-            If Et.Length < Phone.Length Then
-                Ph += " x " & Mid(Phone, Et.Length + 1)
+            If Et.Length < We.Length Then
+                Ph += " x " & Mid(We, Et.Length + 1)
             End If
             Return Ph
         Else

@@ -364,13 +364,13 @@ Namespace Lookup
         ''' <returns></returns>
         Public Overridable Function FindCitiesByPostalCode(ByVal PostalCode As String) As String() Implements BELRAVEL.BELRAVELInterfaces.ICountry.FindCitiesByPostalCode
 
-            ' Rebuilds the lookup on every call. Apart from the CA trim, the key is used as given,
-            ' so it must already match the lowercased, shortened form stored in the lookup.
+            ' Rebuilds the lookup on every call. The key is lowercased and stripped of spaces as in
+            ' FindStateByPostalCode; apart from the CA trim it is not shortened.
             PopulateZipLookup()
             If countryCode = "CA" Then
                 PostalCode = Left(PostalCode, 3)
             End If
-            Dim i As Integer = _zipsLookup.BinarySearch(PostalCode, New Zip.compareZipCode)
+            Dim i As Integer = _zipsLookup.BinarySearch(PostalCode.ToLower.Replace(" ", ""), New Zip.compareZipCode)
             If i < 0 Then Return Nothing
             Dim z As Zip = CType(_zipsLookup(i), Zip)
             ' Several entries can share a shortened code, such as every CA code starting "k1a".

@@ -186,9 +186,9 @@ Namespace Users
             Dim cnt As Integer = br.ReadInt32
             For i As Integer = 0 To cnt - 1
                 Dim item As New Followup
-                ' Each follow-up receives this list as its owner but is not added to the list
-                ' here.
+                ' Each follow-up receives this list as its owner and is appended.
                 item.ReadFrom(br, Nothing, Me)
+                all.Add(item)
 
             Next
             _loaded = br.ReadBoolean

@@ -149,14 +149,15 @@ Namespace Users
 		End Sub
 
 		''' <summary>
-		''' Items are not added to the list here; each one only receives this list through its
-		''' ReadFrom. A count of zero or less reads nothing more.
+		''' Each task is read with this list as its parent and appended. A count of zero or less
+		''' reads nothing more.
 		''' </summary>
 		Public Overridable Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVELInterfaces.IPersonalTaskList.ReadFrom
 			Dim cnt As Integer = br.ReadInt32
 			For i As Integer = 0 To cnt - 1
 				Dim item As New PersonalTask
 				item.ReadFrom(br, Me)
+				all.Add(item)
 			Next
 		End Sub
 

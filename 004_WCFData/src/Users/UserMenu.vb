@@ -163,6 +163,8 @@ Namespace Users
         End Sub
 
         Public Sub ReadFrom(br As System.IO.BinaryReader, parent As BELRAVELInterfaces.IUserMenu, root As BELRAVELInterfaces.IUserMenuList) Implements BELRAVELInterfaces.IUserMenu.ReadFrom
+            _Parent = parent
+            _RootParent = root
             ' Layout: detail level, then a flag byte where bits 1, 2, 4 and 8 mark Category1,
             ' Category2, DefaultAccessLevel and the image as present.
             Dim lvl As BELRAVEL.eDetailLevel = br.ReadByte
@@ -216,13 +218,13 @@ Namespace Users
 
             _dataObject = br.ReadString
 
-            ' This second counted list must still be read to keep the stream position in step,
-            ' even though the entries are not stored.
+            ' The second counted list holds the shortcuts.
             If lvl <> 1 Then
                 Dim c As Integer = br.ReadInt32
                 For i = 0 To c - 1
                     Dim m As New UserMenu
                     m.ReadFrom(br, Nothing, Nothing)
+                    _shortcuts.Add(m)
                 Next
             End If
 
