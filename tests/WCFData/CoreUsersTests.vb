@@ -125,4 +125,11 @@ Public Class CoreUsersTests
         Assert.Same(shortcut, l.FindItemByID("20-5"))
         Assert.Same(deep, l.FindItemByID("300"))
     End Sub
+
+    <Fact>
+    Public Sub ModuleVersionIsReadFromTheApplicationFolder()
+        ' My.Application.Info.DirectoryPath (MyType Windows) is WCFData.dll's folder here; any failure would give "".
+        Dim m As New WCFData.Users.UserMenu With {.Path = "WCFData.dll"}
+        Assert.Equal(GetType(WCFData.SingleBase).Assembly.GetName.Version.ToString, m.LocalVersion)
+    End Sub
 End Class
