@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -13,7 +13,7 @@ Namespace Email
 
         Inherits SingleBaseValidator
 
-        Implements BELRAVEL.IEmailGroup
+        Implements BI.IEmailGroup
 
 #Region " Private Variables "
 
@@ -24,7 +24,7 @@ Namespace Email
         Private _description As String
         Private _locked As Boolean
         Private _createDate As Date
-        Private _parent As BELRAVEL.IEmailGroupList
+        Private _parent As BI.IEmailGroupList
 
 #End Region
 
@@ -91,7 +91,7 @@ Namespace Email
         ''' <summary>
         ''' Gets the number of accounts attached to the group
         ''' </summary>
-        Public ReadOnly Property AttachedAccounts() As Integer Implements BELRAVEL.IEmailGroup.AttachedAccounts
+        Public ReadOnly Property AttachedAccounts() As Integer Implements BI.IEmailGroup.AttachedAccounts
             Get
                 Return _accounts
             End Get
@@ -100,7 +100,7 @@ Namespace Email
         ''' <summary>
         ''' Creates  a deep copy of the EmailGroup
         ''' </summary>
-        Public Function Clone() As BELRAVEL.IEmailGroup Implements BELRAVEL.IEmailGroup.Clone
+        Public Function Clone() As BI.IEmailGroup Implements BI.IEmailGroup.Clone
             ' MemberwiseClone copies every field, so the copy shares the same Parent collection.
             Dim s As EmailGroup = CType(Me.MemberwiseClone, EmailGroup)
 
@@ -115,7 +115,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Description
         ''' </summary>
-        Public Property Description() As String Implements BELRAVEL.IEmailGroup.Description
+        Public Property Description() As String Implements BI.IEmailGroup.Description
             Get
                 Return _description
             End Get
@@ -128,7 +128,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database Identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IEmailGroup.ID
+        Public Property ID() As Integer Implements BI.IEmailGroup.ID
             Get
                 Return _id
             End Get
@@ -141,7 +141,7 @@ Namespace Email
         ''' <summary>
         ''' Gets an indication of whether the Group is locked
         ''' </summary>
-        Public ReadOnly Property IsLocked() As Boolean Implements BELRAVEL.IEmailGroup.IsLocked
+        Public ReadOnly Property IsLocked() As Boolean Implements BI.IEmailGroup.IsLocked
             Get
                 Return _locked
             End Get
@@ -150,7 +150,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Group Name
         ''' </summary>
-        Public Property Name() As String Implements BELRAVEL.IEmailGroup.Name
+        Public Property Name() As String Implements BI.IEmailGroup.Name
             Get
                 Return _name
             End Get
@@ -163,11 +163,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IEmailGroupList Implements BELRAVEL.IEmailGroup.Parent
+        Public Property Parent() As BI.IEmailGroupList Implements BI.IEmailGroup.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IEmailGroupList)
+            Set(ByVal Value As BI.IEmailGroupList)
                 _parent = Value
             End Set
         End Property
@@ -175,7 +175,7 @@ Namespace Email
         ''' <summary>
         ''' Gets the Creation Date
         ''' </summary>
-        Public ReadOnly Property CreateDate() As DateTime Implements BELRAVEL.IEmailGroup.CreateDate
+        Public ReadOnly Property CreateDate() As DateTime Implements BI.IEmailGroup.CreateDate
             Get
                 Return Me._createDate
             End Get
@@ -184,7 +184,7 @@ Namespace Email
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel)
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IEmailGroup.WriteTo
             ' The field order must match ReadFrom exactly, because the stream carries no field
             ' names. Unlike the other email objects, a group writes no detail-level byte.
             bw.Write(Me._accounts)
@@ -211,7 +211,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IEmailGroupList)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IEmailGroupList) Implements BI.IEmailGroup.ReadFrom
             ' Fields are assigned directly rather than through the properties, so reading does not
             ' mark the group dirty. Status is restored from the stream last.
             Me._parent = parent
@@ -228,7 +228,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets OldID used in synchronization data
         ''' </summary>
-        Public Property OldID() As Integer Implements BELRAVEL.IOldIDField.OldID
+        Public Property OldID() As Integer Implements BI.IEmailGroup.OldID
             Get
                 Return _oldID
             End Get

@@ -60,7 +60,7 @@ Namespace Email
 
 #Region "Properties"
 
-        Public Function Count() As Long
+        Public Function Count() As Long Implements IEmailGroupList.Count
             Return all.Count
         End Function
 
@@ -142,7 +142,7 @@ Namespace Email
         ''' Layout is an Int32 count followed by each group. With Updates only dirty groups are
         ''' written.
         ''' </summary>
-        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISCEBase.WriteTo
+        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel) Implements IEmailGroupList.WriteTo
             Dim sublist As ArrayList
             If DetailLevel = eDetailLevel.Updates Then
                 sublist = New ArrayList
@@ -158,7 +158,7 @@ Namespace Email
             Next
         End Sub
 
-        Public Sub ReadFrom(br As System.IO.BinaryReader) Implements BELRAVEL.ISCEBase.ReadFrom
+        Public Sub ReadFrom(br As System.IO.BinaryReader) Implements IEmailGroupList.ReadFrom
             Dim count As Integer = br.ReadInt32()
             ' Groups are appended to the existing list without clearing it. A count of 0 reads
             ' nothing.

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -12,7 +12,7 @@ Namespace Email
     <Serializable()> _
     Public Class EmailTag
         Inherits SingleBase
-        Implements BELRAVEL.IEmailTag
+        Implements BI.IEmailTag
         Implements IComparable
 
 #Region " Private Variables "
@@ -26,7 +26,7 @@ Namespace Email
         'the tag name for message template
         Private _tag As String
         'the parent of the tag
-        Private _parent As BELRAVEL.IEmailTemplate
+        Private _parent As BI.IEmailTemplate
         'the parse error if any
         Private _lastParseError As String
 
@@ -48,7 +48,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets free format Description of the EmailTag for the EmailTemplate
         ''' </summary>
-        Public Property Description() As String Implements BELRAVEL.IEmailTag.Description
+        Public Property Description() As String Implements BI.IEmailTag.Description
             Get
                 Return _Desc
             End Get
@@ -60,7 +60,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IEmailTag.ID
+        Public Property ID() As Integer Implements BI.IEmailTag.ID
             Get
                 Return _id
             End Get
@@ -72,7 +72,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the name of the EmailTag for the EmailTemplate
         ''' </summary>
-        Public Property Name() As String Implements BELRAVEL.IEmailTag.Name
+        Public Property Name() As String Implements BI.IEmailTag.Name
             Get
                 Return _name
             End Get
@@ -84,11 +84,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the backup pointer to the Parent object
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IEmailTemplate Implements BELRAVEL.IEmailTag.Parent
+        Public Property Parent() As BI.IEmailTemplate Implements BI.IEmailTag.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IEmailTemplate)
+            Set(ByVal Value As BI.IEmailTemplate)
                 _parent = Value
             End Set
         End Property
@@ -96,7 +96,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the actual tag value
         ''' </summary>
-        Public Property Tag() As String Implements BELRAVEL.IEmailTag.Tag
+        Public Property Tag() As String Implements BI.IEmailTag.Tag
             Get
                 Return _tag
             End Get
@@ -122,7 +122,7 @@ Namespace Email
         ''' <summary>
         ''' Gets the last parse error
         ''' </summary>
-        Public ReadOnly Property LastParseError() As String Implements BELRAVEL.IEmailTag.LastParseError
+        Public ReadOnly Property LastParseError() As String Implements BI.IEmailTag.LastParseError
             Get
                 Return _lastParseError
             End Get
@@ -152,7 +152,7 @@ Namespace Email
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IEmailTag.WriteTo
             ' DetailLevel is ignored and no detail-level byte is written. ReadFrom expects exactly
             ' this order: description, ID, name, tag, parse error, status. BinaryWriter rejects a
             ' null string, so null is written as "" and comes back as "".
@@ -183,7 +183,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IEmailTemplate)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IEmailTemplate) Implements BI.IEmailTag.ReadFrom
             ' Fields are assigned directly, so reading does not mark the tag dirty. Status is
             ' taken from the stream last.
             Me._Desc = br.ReadString

@@ -99,7 +99,7 @@ Namespace Email
         ''' Layout: detail level byte, then TextIn, TextOut, SubjectIn, SubjectOut, then errors only
         ''' when not Minimal. ReadFrom reads in this same order.
         ''' </summary>
-        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISCEBase.WriteTo
+        Public Sub WriteTo(bw As System.IO.BinaryWriter, DetailLevel As BELRAVEL.eDetailLevel) Implements IEmailTagParser.WriteTo
             ' The level is stored in the stream so the reader knows whether the error block
             ' follows. Values must fit in a byte.
             bw.Write(CByte(DetailLevel))
@@ -117,7 +117,7 @@ Namespace Email
             End If
         End Sub
 
-        Public Sub ReadFrom(br As System.IO.BinaryReader) Implements BELRAVEL.ISCEBase.ReadFrom
+        Public Sub ReadFrom(br As System.IO.BinaryReader) Implements IEmailTagParser.ReadFrom
             ' The level is taken from the stream, not from the caller.
             Dim DetailLevel As eDetailLevel = CType(br.ReadByte, eDetailLevel)
             _textIn = br.ReadString

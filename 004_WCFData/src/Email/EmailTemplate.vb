@@ -1,6 +1,6 @@
 Imports System.Collections.ObjectModel
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports CDC = BELRAVEL
 
 Namespace Email
@@ -11,7 +11,7 @@ Namespace Email
     <Serializable()> _
     Public Class EmailTemplate
         Inherits SingleBase
-        Implements BELRAVEL.IEmailTemplate
+        Implements BI.IEmailTemplate
 
 #Region " Private Variables "
 
@@ -22,7 +22,7 @@ Namespace Email
         'the template name
         Private _name As String
         'the template parent located in the parent collections base class
-        Private _Parent As BELRAVEL.IEmailTemplateList
+        Private _Parent As BI.IEmailTemplateList
         'tracks if the object is Active
         Private _active As Boolean
         'the template raw message
@@ -51,7 +51,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Description of the template
         ''' </summary>
-        Public Property Description() As String Implements BELRAVEL.IEmailTemplate.Description
+        Public Property Description() As String Implements BI.IEmailTemplate.Description
             Get
                 Return _Desc
             End Get
@@ -64,7 +64,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database Identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IEmailTemplate.ID
+        Public Property ID() As Integer Implements BI.IEmailTemplate.ID
             Get
                 Return _id
             End Get
@@ -77,7 +77,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the template name
         ''' </summary>
-        Public Property Name() As String Implements BELRAVEL.IEmailTemplate.Name
+        Public Property Name() As String Implements BI.IEmailTemplate.Name
             Get
                 Return _name
             End Get
@@ -90,7 +90,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Contents of the template
         ''' </summary>
-        Public Property RawMessage() As String Implements BELRAVEL.IEmailTemplate.RawMessage
+        Public Property RawMessage() As String Implements BI.IEmailTemplate.RawMessage
             Get
                 Return _text
             End Get
@@ -103,7 +103,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Subject line of the email message
         ''' </summary>
-        Public Property Subject() As String Implements BELRAVEL.IEmailTemplate.Subject
+        Public Property Subject() As String Implements BI.IEmailTemplate.Subject
             Get
                 Return _subject
             End Get
@@ -116,7 +116,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the flag which dictates whether the template is Available to be used in a message
         ''' </summary>
-        Public Property Active() As Boolean Implements BELRAVEL.IEmailTemplate.Active
+        Public Property Active() As Boolean Implements BI.IEmailTemplate.Active
             Get
                 Return Me._active
             End Get
@@ -129,7 +129,7 @@ Namespace Email
         ''' <summary>
         ''' Gets the sort list of tags available for the template
         ''' </summary>
-        Public ReadOnly Property AvailableTags() As System.Collections.ArrayList Implements BELRAVEL.IEmailTemplate.AvailableTags
+        Public ReadOnly Property AvailableTags() As System.Collections.ArrayList Implements BI.IEmailTemplate.AvailableTags
             Get
                 'return sorted arraylist of tag placeholders
                 Dim ret As ArrayList = New ArrayList(Me._tags.Values)
@@ -144,11 +144,11 @@ Namespace Email
         ''' <summary>
         ''' Gets a tag from the tags hash table
         ''' </summary>
-        Public ReadOnly Property GetTag(ByVal tag As String) As BELRAVEL.IEmailTag Implements BELRAVEL.IEmailTemplate.GetTag
+        Public ReadOnly Property GetTag(ByVal tag As String) As BI.IEmailTag Implements BI.IEmailTemplate.GetTag
             Get
                 ' An unknown tag gives Nothing rather than an exception.
                 If Me._tags.ContainsKey(tag) Then
-                    Return CType(Me._tags.Item(tag), BELRAVEL.IEmailTag)
+                    Return CType(Me._tags.Item(tag), BI.IEmailTag)
                 Else
                     Return Nothing
                 End If
@@ -190,11 +190,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IEmailTemplateList
+        Public Property Parent() As BI.IEmailTemplateList
             Get
                 Return _Parent
             End Get
-            Set(ByVal Value As BELRAVEL.IEmailTemplateList)
+            Set(ByVal Value As BI.IEmailTemplateList)
                 _Parent = Value
             End Set
         End Property
@@ -206,7 +206,7 @@ Namespace Email
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As CDC.eDetailLevel) Implements CDC.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As CDC.eDetailLevel) Implements BI.IEmailTemplate.WriteTo
 
             'write the detail level
             bw.Write(CByte(DetailLevel))
@@ -242,7 +242,7 @@ Namespace Email
                 ' two of them share a Tag value.
                 If DetailLevel = CDC.eDetailLevel.dirty_only Then
                     TempTags = New Hashtable
-                    For Each tag As BELRAVEL.IEmailTag In Me._tags.Values
+                    For Each tag As BI.IEmailTag In Me._tags.Values
                         'only add the tag if dirty
                         If tag.IsDirty Then TempTags.Add(tag.Tag, tag)
                     Next
@@ -252,7 +252,7 @@ Namespace Email
                 ' The count precedes the records so the reader knows how many follow. For example,
                 ' 3 dirty tags out of 10 writes 3, then three tag records.
                 bw.Write(TempTags.Count)
-                For Each t As BELRAVEL.IEmailTag In TempTags.Values
+                For Each t As BI.IEmailTag In TempTags.Values
                     ' Each tag writes without a detail byte of its own, matching
                     ' EmailTag.ReadFrom.
                     t.WriteTo(bw, DetailLevel)
@@ -265,7 +265,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IEmailTemplateList)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IEmailTemplateList) Implements BI.IEmailTemplate.ReadFrom
             'read the detail level
             Dim DetailLevel As CDC.eDetailLevel = CType(br.ReadByte, CDC.eDetailLevel)
             ' Fields are assigned directly, so reading does not mark the template dirty.

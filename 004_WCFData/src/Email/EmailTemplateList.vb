@@ -21,7 +21,7 @@ Namespace Email
     ' ===============================================================
 
 
-    Public Function Count() As Long
+    Public Function Count() As Long Implements IEmailTemplateList.Count
       Return _list.Count
     End Function 'Count
 
@@ -72,7 +72,7 @@ Namespace Email
     ''' Only templates whose status is neither Deleted nor Saved count, so deleted templates never
     ''' make the list dirty.
     ''' </summary>
-    ReadOnly Property IsDirty() As Boolean
+    ReadOnly Property IsDirty() As Boolean Implements IEmailTemplateList.IsDirty
       Get
         For Each template As IEmailTemplate In _list
           If template.Status <> BELRAVEL.eStatus.Deleted AndAlso _
@@ -84,10 +84,10 @@ Namespace Email
       End Get
     End Property
 
-    Public Overridable Function NewEmailTemplate() As BELRAVEL.BELRAVELInterfaces.IEmailTemplate Implements BELRAVEL.BELRAVELInterfaces.IEmailTemplateList.NewEmailTemplate
+    Public Overridable Function NewEmailTemplate() As BELRAVEL.BELRAVELInterfaces.IEmailTemplate
       Return New EmailTemplate()
     End Function
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISingleBase.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IEmailTemplateList.WriteTo
       Dim lSave As New ArrayList
       ' With DirtyOnly, the count written covers only the dirty templates. Every other level
       ' writes all items.
@@ -111,7 +111,7 @@ Namespace Email
     ''' Items are appended to whatever the list already holds. A count of zero or less reads
     ''' nothing.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVEL.ISingleBase.ReadFrom
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements IEmailTemplateList.ReadFrom
       Dim count As Integer = br.ReadInt32
       For i As Integer = 0 To count - 1
         Dim item As IEmailTemplate = NewEmailTemplate()

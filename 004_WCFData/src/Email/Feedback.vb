@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -8,14 +8,14 @@ Namespace Email
     <Serializable()> _
     Public Class Feedback
         Inherits SingleBase
-        Implements BELRAVEL.IFeedback
+        Implements BI.IFeedback
 
 #Region " Private Variables "
 
         Private _dt As Date
-        Private _parent As BELRAVEL.IMessage
+        Private _parent As BI.IMessage
         Private _answer As String
-        Private _question As BELRAVEL.IFeedbackQuestion
+        Private _question As BI.IFeedbackQuestion
 
 #End Region
 
@@ -48,7 +48,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Creation Date
         ''' </summary>
-        Public Property CreateDate() As Date Implements BELRAVEL.IFeedback.CreateDate
+        Public Property CreateDate() As Date Implements BI.IFeedback.CreateDate
             Get
                 Return _dt
             End Get
@@ -61,11 +61,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IMessage Implements BELRAVEL.IFeedback.Parent
+        Public Property Parent() As BI.IMessage Implements BI.IFeedback.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IMessage)
+            Set(ByVal Value As BI.IMessage)
                 _parent = Value
             End Set
         End Property
@@ -73,7 +73,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Answer to the Question
         ''' </summary>
-        Public Property Answer() As String Implements BELRAVEL.IFeedback.Answer
+        Public Property Answer() As String Implements BI.IFeedback.Answer
             Get
                 Return _answer
             End Get
@@ -86,11 +86,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Question on file
         ''' </summary>
-        Public Property Question() As BELRAVEL.IFeedbackQuestion Implements BELRAVEL.IFeedback.Question
+        Public Property Question() As BI.IFeedbackQuestion Implements BI.IFeedback.Question
             Get
                 Return _question
             End Get
-            Set(ByVal Value As BELRAVEL.IFeedbackQuestion)
+            Set(ByVal Value As BI.IFeedbackQuestion)
                 _question = Value
             End Set
         End Property
@@ -102,7 +102,7 @@ Namespace Email
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IFeedback.WriteTo
             ' Layout: detail byte, date, the question's own nested record (with its own detail
             ' byte), answer, then status.
             bw.Write(CByte(DetailLevel))
@@ -120,7 +120,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IMessage)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IMessage) Implements BI.IFeedback.ReadFrom
             ' Consumes the detail-level byte that WriteTo writes first, keeping the stream
             ' aligned.
             Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -8,13 +8,13 @@ Namespace Email
     <Serializable()> _
     Public Class FeedbackQuestion
         Inherits SingleBaseValidator
-        Implements BELRAVEL.IFeedbackQuestion
+        Implements BI.IFeedbackQuestion
 
 #Region " Private Variables "
 
         Private _id As Integer
         Private _name As String
-        Private _parent As BELRAVEL.IFeedbackQuestionList
+        Private _parent As BI.IFeedbackQuestionList
         Private _type As Utils.eOptionDisplay
 
 #End Region
@@ -78,7 +78,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database Identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IFeedbackQuestion.ID
+        Public Property ID() As Integer Implements BI.IFeedbackQuestion.ID
             Get
                 Return _id
             End Get
@@ -90,7 +90,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Question
         ''' </summary>
-        Public Property Name() As String Implements BELRAVEL.IFeedbackQuestion.Name
+        Public Property Name() As String Implements BI.IFeedbackQuestion.Name
             Get
                 Return _name
             End Get
@@ -103,11 +103,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IFeedbackQuestionList Implements BELRAVEL.IFeedbackQuestion.Parent
+        Public Property Parent() As BI.IFeedbackQuestionList Implements BI.IFeedbackQuestion.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IFeedbackQuestionList)
+            Set(ByVal Value As BI.IFeedbackQuestionList)
                 _parent = Value
             End Set
         End Property
@@ -115,7 +115,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets how to display the Question (List, Multiline)
         ''' </summary>
-        Public Property Type() As Utils.eOptionDisplay Implements BELRAVEL.IFeedbackQuestion.Type
+        Public Property Type() As Utils.eOptionDisplay Implements BI.IFeedbackQuestion.Type
             Get
                 Return _type
             End Get
@@ -132,15 +132,15 @@ Namespace Email
         ''' <summary>
         ''' Creates a copy of the Question
         ''' </summary>
-        Public Function Clone() As BELRAVEL.IFeedbackQuestion Implements BELRAVEL.IFeedbackQuestion.Clone
+        Public Function Clone() As BI.IFeedbackQuestion Implements BI.IFeedbackQuestion.Clone
             ' Shallow copy: the copy keeps the same Parent list reference.
-            Return CType(Me.MemberwiseClone, BELRAVEL.IFeedbackQuestion)
+            Return CType(Me.MemberwiseClone, BI.IFeedbackQuestion)
         End Function
 
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IFeedbackQuestion.WriteTo
             ' Layout: detail byte, ID, text, display type as one byte, then status. ReadFrom must
             ' consume fields in this order, including when the record is nested inside a Feedback
             ' record.
@@ -160,7 +160,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IFeedbackQuestionList)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IFeedbackQuestionList) Implements BI.IFeedbackQuestion.ReadFrom
             ' The parent is attached before reading. Feedback passes Nothing here.
             Me._parent = parent
             ' Read only to keep the stream aligned with the detail byte written first.

@@ -42,7 +42,7 @@ Namespace Email
     Public Function GetList() As System.Collections.ArrayList Implements IFeedbackQuestionList.GetList
       Return all
     End Function
-    ReadOnly Property IsDirty() As Boolean
+    ReadOnly Property IsDirty() As Boolean Implements IFeedbackQuestionList.IsDirty
       Get
         Dim dirty As Boolean
         For Each item As IFeedbackQuestion In all
@@ -104,7 +104,7 @@ Namespace Email
     Public Overridable Function Save() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IFeedbackQuestionList.Save
 
     End Function
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISingleBase.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IFeedbackQuestionList.WriteTo
       Dim lSave As New ArrayList
       If DetailLevel = eDetailLevel.DirtyOnly Then
         For Each item As IFeedbackQuestion In all
@@ -123,7 +123,7 @@ Namespace Email
     ''' <summary>
     ''' Appends without clearing, so reading twice duplicates the questions.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements BELRAVEL.ISingleBase.ReadFrom
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader) Implements IFeedbackQuestionList.ReadFrom
       Dim count As Integer = br.ReadInt32
       For i As Integer = 0 To count - 1
         ' NewQuestion is used so each item already has a parent and a default status before its

@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -8,16 +8,16 @@ Namespace Email
     <Serializable()> _
     Public Class FolderAction
         Inherits SingleBaseValidator
-        Implements BELRAVEL.IFolderAction
+        Implements BI.IFolderAction
 
 #Region " Private Variables "
 
-        Private _account As BELRAVEL.IAccount
+        Private _account As BI.IAccount
         Private _emailAddress As String
         Private _id As Integer
         Private _oldID As Integer
-        Private _parent As BELRAVEL.IFolderActionList
-        Private _supplier As BELRAVEL.ISupplier
+        Private _parent As BI.IFolderActionList
+        Private _supplier As BI.ISupplier
 
 #End Region
 
@@ -51,11 +51,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the owner Account
         ''' </summary>
-        Public Property Account() As BELRAVEL.IAccount Implements BELRAVEL.IFolderAction.Account
+        Public Property Account() As BI.IAccount Implements BI.IFolderAction.Account
             Get
                 Return _account
             End Get
-            Set(ByVal Value As BELRAVEL.IAccount)
+            Set(ByVal Value As BI.IAccount)
                 _account = Value
                 MyBase.Status = Utils.eStatus.dirty
             End Set
@@ -64,7 +64,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Email Address for the managed Folder
         ''' </summary>
-        Public Property EmailAddress() As String Implements BELRAVEL.IFolderAction.EmailAddress
+        Public Property EmailAddress() As String Implements BI.IFolderAction.EmailAddress
             Get
                 Return _emailAddress
             End Get
@@ -77,7 +77,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database Identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IFolderAction.ID
+        Public Property ID() As Integer Implements BI.IFolderAction.ID
             Get
                 Return _id
             End Get
@@ -89,11 +89,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IFolderActionList Implements BELRAVEL.IFolderAction.Parent
+        Public Property Parent() As BI.IFolderActionList Implements BI.IFolderAction.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IFolderActionList)
+            Set(ByVal Value As BI.IFolderActionList)
                 _parent = Value
             End Set
         End Property
@@ -101,11 +101,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the Supplier
         ''' </summary>
-        Public Property Supplier() As BELRAVEL.ISupplier Implements BELRAVEL.IFolderAction.Supplier
+        Public Property Supplier() As BI.ISupplier Implements BI.IFolderAction.Supplier
             Get
                 Return _supplier
             End Get
-            Set(ByVal Value As BELRAVEL.ISupplier)
+            Set(ByVal Value As BI.ISupplier)
                 ' Unlike Account and EmailAddress, changing Supplier does not mark the action
                 ' dirty.
                 _supplier = Value
@@ -132,15 +132,15 @@ Namespace Email
         ''' <summary>
         ''' Creates a copy of the FolderAction
         ''' </summary>
-        Public Function Clone() As BELRAVEL.IFolderAction Implements BELRAVEL.IFolderAction.Clone
+        Public Function Clone() As BI.IFolderAction Implements BI.IFolderAction.Clone
             ' Shallow copy: the copy shares the same Account, Supplier and Parent objects.
-            Return CType(Me.MemberwiseClone, BELRAVEL.IFolderAction)
+            Return CType(Me.MemberwiseClone, BI.IFolderAction)
         End Function
 
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IFolderAction.WriteTo
             ' Layout: detail byte, ID, old ID, address, account ID, supplier ID, then status.
             bw.Write(CByte(DetailLevel))
             bw.Write(Me._id)
@@ -168,7 +168,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IFolderActionList)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IFolderActionList) Implements BI.IFolderAction.ReadFrom
             ' Read only to keep the stream aligned with the detail byte written first.
             Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)
             Me._id = br.ReadInt32
@@ -195,7 +195,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets OldID used in synchronization data
         ''' </summary>
-        Public Property OldID() As Integer Implements BELRAVEL.IOldIDField.OldID
+        Public Property OldID() As Integer Implements BI.IFolderAction.OldID
             Get
                 Return _oldID
             End Get

@@ -110,7 +110,7 @@ Namespace Email
         _parent = value
       End Set
     End Property
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISingleBase.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IFolderActionList.WriteTo
       Dim lSave As New ArrayList
       If DetailLevel = eDetailLevel.DirtyOnly Then
         For Each item As IFolderAction In all

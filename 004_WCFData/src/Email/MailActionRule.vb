@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports BELRAVEL = BELRAVEL.BELRAVELInterfaces
+Imports BI = BELRAVEL.BELRAVELInterfaces
 Imports Utils = BELRAVEL
 
 Namespace Email
@@ -12,7 +12,7 @@ Namespace Email
     <Serializable()> _
     Public Class MailActionRule
         Inherits SingleBaseValidator
-        Implements BELRAVEL.IMailActionRule
+        Implements BI.IMailActionRule
         Implements IComparable
 
 #Region " Private Variables "
@@ -28,9 +28,9 @@ Namespace Email
         Private _forwardAction As Boolean
         Private _forwardEmailList As String
         Private _saveToFolderAction As Boolean
-        Private _folder As BELRAVEL.IMailFolder
+        Private _folder As BI.IMailFolder
         Private _logicalOperator As Utils.eEmailMarketingLogicalLinkType
-        Private _parent As BELRAVEL.IMailActionRuleList
+        Private _parent As BI.IMailActionRuleList
 
 #End Region
 
@@ -84,7 +84,7 @@ Namespace Email
         ''' <summary>
         ''' Gets the conditional logic for the Action
         ''' </summary>
-        Public ReadOnly Property Conditions() As BELRAVEL.IMailRuleConditionList Implements BELRAVEL.IMailActionRule.Conditions
+        Public ReadOnly Property Conditions() As BI.IMailRuleConditionList Implements BI.IMailActionRule.Conditions
             Get
                 Return Me._conditions
             End Get
@@ -93,7 +93,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the database Identifier
         ''' </summary>
-        Public Property ID() As Integer Implements BELRAVEL.IMailActionRule.ID
+        Public Property ID() As Integer Implements BI.IMailActionRule.ID
             Get
                 Return _id
             End Get
@@ -106,7 +106,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the rule name.
         ''' </summary>
-        Public Property Name() As String Implements BELRAVEL.IMailActionRule.Name
+        Public Property Name() As String Implements BI.IMailActionRule.Name
             Get
                 Return _name
             End Get
@@ -119,7 +119,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets if the message must be deleted.
         ''' </summary>
-        Public Property DeleteAction() As Boolean Implements BELRAVEL.IMailActionRule.DeleteAction
+        Public Property DeleteAction() As Boolean Implements BI.IMailActionRule.DeleteAction
             Get
                 Return Me._deleteAction
             End Get
@@ -132,7 +132,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets if the message should be forwarded to a list of emails
         ''' </summary>
-        Public Property ForwardAction() As Boolean Implements BELRAVEL.IMailActionRule.ForwardAction
+        Public Property ForwardAction() As Boolean Implements BI.IMailActionRule.ForwardAction
             Get
                 Return _forwardAction
             End Get
@@ -145,7 +145,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the list of emails to send the message to.
         ''' </summary>
-        Public Property ForwardEmailList() As String Implements BELRAVEL.IMailActionRule.ForwardEmailList
+        Public Property ForwardEmailList() As String Implements BI.IMailActionRule.ForwardEmailList
             Get
                 Return _forwardEmailList
             End Get
@@ -158,7 +158,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets if the message should be copied to the selected Folder
         ''' </summary>
-        Public Property SaveToFolderAction() As Boolean Implements BELRAVEL.IMailActionRule.SaveToFolderAction
+        Public Property SaveToFolderAction() As Boolean Implements BI.IMailActionRule.SaveToFolderAction
             Get
                 Return _saveToFolderAction
             End Get
@@ -171,11 +171,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the destination Folder when the SaveToFolderAction is True
         ''' </summary>
-        Public Property Folder() As BELRAVEL.IMailFolder Implements BELRAVEL.IMailActionRule.Folder
+        Public Property Folder() As BI.IMailFolder Implements BI.IMailActionRule.Folder
             Get
                 Return _folder
             End Get
-            Set(ByVal Value As BELRAVEL.IMailFolder)
+            Set(ByVal Value As BI.IMailFolder)
                 _folder = Value
                 MyBase.Status = Utils.eStatus.dirty
             End Set
@@ -184,7 +184,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the logical Join operator
         ''' </summary>
-        Public Property LogicalOperator() As Utils.eEmailMarketingLogicalLinkType Implements BELRAVEL.IMailActionRule.LogicalOperator
+        Public Property LogicalOperator() As Utils.eEmailMarketingLogicalLinkType Implements BI.IMailActionRule.LogicalOperator
             Get
                 Return _logicalOperator
             End Get
@@ -197,11 +197,11 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets the back up pointer to the Parent Collection
         ''' </summary>
-        Public Property Parent() As BELRAVEL.IMailActionRuleList Implements BELRAVEL.IMailActionRule.Parent
+        Public Property Parent() As BI.IMailActionRuleList Implements BI.IMailActionRule.Parent
             Get
                 Return _parent
             End Get
-            Set(ByVal Value As BELRAVEL.IMailActionRuleList)
+            Set(ByVal Value As BI.IMailActionRuleList)
                 _parent = Value
             End Set
         End Property
@@ -254,16 +254,16 @@ Namespace Email
         ''' <summary>
         ''' Creates a copy of the Action Rule
         ''' </summary>
-        Public Function Clone() As BELRAVEL.IMailActionRule Implements BELRAVEL.IMailActionRule.Clone
+        Public Function Clone() As BI.IMailActionRule Implements BI.IMailActionRule.Clone
             ' Shallow copy: the copy shares the same Conditions list, Folder and Parent. Editing
             ' conditions on the copy also changes the original.
-            Return CType(Me.MemberwiseClone, BELRAVEL.IMailActionRule)
+            Return CType(Me.MemberwiseClone, BI.IMailActionRule)
         End Function
 
         ''' <summary>
         ''' Serializes the object data into a binary writer
         ''' </summary>
-        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements Utils.ISingleBase.WriteTo
+        Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As Utils.eDetailLevel) Implements BI.IMailActionRule.WriteTo
             ' Layout: detail byte, IDs, name, action flags, forward list, folder flag with
             ' optional folder record, operator byte, conditions (skipped in minimal mode), then
             ' status.
@@ -303,7 +303,7 @@ Namespace Email
         ''' <summary>
         ''' Deserializes the object data from a binary reader
         ''' </summary>
-        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.IMailActionRuleList)
+        Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IMailActionRuleList) Implements BI.IMailActionRule.ReadFrom
             Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)
             Me._id = br.ReadInt32
             Me._oldID = br.ReadInt32
@@ -349,7 +349,7 @@ Namespace Email
         Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
             ' Orders rules by Name, and a null Name sorts first. Any IMailActionRule is accepted;
             ' any other type throws InvalidCastException.
-            Return String.Compare(Me.Name, DirectCast(obj, BELRAVEL.IMailActionRule).Name)
+            Return String.Compare(Me.Name, DirectCast(obj, BI.IMailActionRule).Name)
         End Function
 
 #End Region
@@ -359,7 +359,7 @@ Namespace Email
         ''' <summary>
         ''' Gets / Sets OldID used in synchronization data
         ''' </summary>
-        Public Property OldID() As Integer Implements BELRAVEL.IOldIDField.OldID
+        Public Property OldID() As Integer Implements BI.IMailActionRule.OldID
             Get
                 Return _oldID
             End Get

@@ -86,7 +86,7 @@ Namespace Email
     ''' <summary>
     ''' One less than the lowest existing ID, never above -1. An empty list gives -1.
     ''' </summary>
-    Protected Function GetNewID() As Integer Implements IMailActionRuleList.GetNewID
+    Protected Function GetNewID() As Integer
       Dim newID As Int32 = 0
       For Each item As MailActionRule In GetList()
         If item.ID < newID Then
@@ -104,7 +104,7 @@ Namespace Email
         _parent = Value
       End Set
     End Property
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISingleBase.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements IMailActionRuleList.WriteTo
       Dim lSave As New ArrayList
       If DetailLevel = eDetailLevel.DirtyOnly Then
         For Each item As IMailActionRule In all

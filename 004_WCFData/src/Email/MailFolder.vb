@@ -200,7 +200,7 @@ Namespace Email
         ''' OldID is saved and loaded next to ID but takes no part in the key or in sorting.
         ''' </summary>
         Private _oldID As Integer
-        Public Property OldID() As Integer
+        Public Property OldID() As Integer Implements IMailFolder.OldID
             Get
                 Return _oldID
             End Get

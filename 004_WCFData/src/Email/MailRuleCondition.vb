@@ -233,7 +233,7 @@ Namespace Email
         End Function
 
         Private _oldID As Integer
-        Public Property OldID() As Integer
+        Public Property OldID() As Integer Implements IMailRuleCondition.OldID
             Get
                 Return _oldID
             End Get

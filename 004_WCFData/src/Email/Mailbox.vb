@@ -10,7 +10,7 @@ Namespace Email
     '''<created>29-Jan-2006</created>
     <Serializable()> _
     Public Class Mailbox
-        Inherits WCFData.Email.SingleBaseValidator
+        Inherits WCFData.SingleBaseValidator
         Implements IMailbox
 
         ' -- For thread-safe
@@ -112,7 +112,7 @@ Namespace Email
         End Property
 
         Private _id As Integer
-        Public Property ID() As Integer Implements ICEBase.ID
+        Public Property ID() As Integer Implements IMailbox.ID
             Get
                 Return _id
             End Get
@@ -264,7 +264,7 @@ Namespace Email
         End Property
 
         Private _replyLink As String = ""
-        Property ReplyLink() As String Implements ISubscriptionInfo.ReplyLink
+        Property ReplyLink() As String Implements IMailbox.ReplyLink
             Get
                 Return _replyLink
             End Get
@@ -277,7 +277,7 @@ Namespace Email
         End Property
 
         Private _subject As String = ""
-        Public Property Subject() As String Implements ISubscriptionInfo.Subject
+        Public Property Subject() As String Implements IMailbox.Subject
             Get
                 Return _subject
             End Get
@@ -290,7 +290,7 @@ Namespace Email
         End Property
 
         Private _trackerURL As String = ""
-        Public Property TrackerURL() As String Implements ISubscriptionInfo.TrackerURL
+        Public Property TrackerURL() As String Implements IMailbox.TrackerURL
             Get
                 Return _trackerURL
             End Get
@@ -304,7 +304,7 @@ Namespace Email
 
         Private _availableToClient As Boolean
         ' -- Not seen or used on the client site
-        Public Property AvailableToClient() As Boolean Implements ISubscriptionInfo.AvailableToClient
+        Public Property AvailableToClient() As Boolean Implements IMailbox.AvailableToClient
             Get
                 Return _availableToClient
             End Get
@@ -318,7 +318,7 @@ Namespace Email
 
         Private _massMailJobs As MassMailJobList
         ' -- Not seen or used on the client site
-        Public Overridable ReadOnly Property MassMailJobs() As IMassMailJobList Implements ISubscriptionInfo.MassMailJobs
+        Public Overridable ReadOnly Property MassMailJobs() As IMassMailJobList Implements IMailbox.MassMailJobs
             Get
                 ' Created on first access and linked back to this mailbox. The jobs are not part
                 ' of WriteTo.
@@ -332,7 +332,7 @@ Namespace Email
 
         Private _email As String = ""
         ' -- Not seen or used on the client site
-        Public Property EmailAddress() As String Implements ISubscriptionInfo.EmailAddress
+        Public Property EmailAddress() As String Implements IMailbox.EmailAddress
             Get
                 Return _email
             End Get
@@ -368,7 +368,7 @@ Namespace Email
         End Function
 
         Private _emailFooter As String = ""
-        Property EmailFooter() As String Implements ISubscriptionInfo.EmailFooter
+        Property EmailFooter() As String Implements IMailbox.EmailFooter
             Get
                 Return _emailFooter
             End Get
@@ -381,7 +381,7 @@ Namespace Email
         End Property
 
         Private _outgoingEmailAddress As String = ""
-        Property OutgoingEmailAddress() As String Implements ISubscriptionInfo.OutgoingEmailAddress
+        Property OutgoingEmailAddress() As String Implements IMailbox.OutgoingEmailAddress
             Get
                 Return _outgoingEmailAddress
             End Get
@@ -421,7 +421,7 @@ Namespace Email
         End Property
 
         Private _belravelProvider As Boolean
-        Property BELRAVELProvider() As Boolean Implements ISubscriptionInfo.BELRAVELProvider
+        Property BELRAVELProvider() As Boolean Implements IMailbox.BELRAVELProvider
             Get
                 Return _belravelProvider
             End Get
@@ -434,7 +434,7 @@ Namespace Email
         End Property
 
         Private _feedbackDelay As Integer
-        Public Property FeedbackSendDelay() As Integer Implements ISubscriptionInfo.FeedbackSendDelay
+        Public Property FeedbackSendDelay() As Integer Implements IMailbox.FeedbackSendDelay
             Get
                 Return _feedbackDelay
             End Get
@@ -447,7 +447,7 @@ Namespace Email
         End Property
 
         Private _feedbackText As String = ""
-        Public Property FeedbackText() As String Implements ISubscriptionInfo.FeedbackText
+        Public Property FeedbackText() As String Implements IMailbox.FeedbackText
             Get
                 Return _feedbackText
             End Get
@@ -460,7 +460,7 @@ Namespace Email
         End Property
 
         ' -- not used anywhere
-        Public ReadOnly Property SendFeedbackRequest() As Boolean Implements ISubscriptionInfo.SendFeedbackRequest
+        Public ReadOnly Property SendFeedbackRequest() As Boolean Implements IMailbox.SendFeedbackRequest
             Get
                 ' True for any positive delay; a delay of 0 or below gives False.
                 Return _feedbackDelay > 0
@@ -468,7 +468,7 @@ Namespace Email
         End Property
 
         ' -- not used anywhere
-        Public ReadOnly Property TrackUserRead() As Boolean Implements ISubscriptionInfo.TrackUserRead
+        Public ReadOnly Property TrackUserRead() As Boolean Implements IMailbox.TrackUserRead
             Get
                 Return TrackerURL <> ""
             End Get
@@ -480,7 +480,7 @@ Namespace Email
 
         ' -- Overrideable
         Private _EmailTags As EmailTemplateList
-        Public Overridable ReadOnly Property EmailTags() As IEmailTemplateList
+        Public Overridable ReadOnly Property EmailTags() As IEmailTemplateList Implements IMailbox.EmailTags
             Get
                 ' The first access creates the list and calls Load once; later accesses reuse it.
                 If _EmailTags Is Nothing Then
@@ -722,14 +722,14 @@ Namespace Email
         End Function
 
         Private _capacity As Integer
-        Public ReadOnly Property CapacityBytes() As Integer Implements IMailboxDataCapacity.CapacityBytes
+        Public ReadOnly Property CapacityBytes() As Integer Implements IMailbox.CapacityBytes
             Get
                 Return _capacity
             End Get
         End Property
 
         Private _used As Decimal
-        Public ReadOnly Property UsedBytes() As Decimal Implements IMailboxDataCapacity.UsedBytes
+        Public ReadOnly Property UsedBytes() As Decimal Implements IMailbox.UsedBytes
             Get
                 Return _used
             End Get
@@ -740,7 +740,7 @@ Namespace Email
         ''' A capacity of 0 returns 0 instead of dividing by zero, and an OverflowException from the
         ''' Decimal arithmetic also returns 0.
         ''' </summary>
-        Public ReadOnly Property UsedPercent() As Single Implements IMailboxDataCapacity.UsedPercent
+        Public ReadOnly Property UsedPercent() As Single Implements IMailbox.UsedPercent
             Get
                 Try
                     If CapacityBytes = 0 Then Return 0
@@ -829,7 +829,7 @@ Namespace Email
         End Function
 
         Private _UnsubscribeText As String = ""
-        Property UnsubscribeText() As String Implements ISubscriptionInfo.UnsubscribeText
+        Property UnsubscribeText() As String Implements IMailbox.UnsubscribeText
             Get
                 Return _UnsubscribeText
             End Get
@@ -846,7 +846,7 @@ Namespace Email
         ''' current text, custom or not, with the default template, stored with its markers as
         ''' written. Either value marks the mailbox dirty even when nothing changes.
         ''' </summary>
-        Public Property IsUnsubscribeTextIncluded() As Boolean Implements ISubscriptionInfo.IsUnsubscribeTextIncluded
+        Public Property IsUnsubscribeTextIncluded() As Boolean Implements IMailbox.IsUnsubscribeTextIncluded
             Get
                 Return _UnsubscribeText <> ""
             End Get

@@ -93,7 +93,7 @@ Namespace Email
         ''' <param name="UserID">Mailboxes linked to this User</param>
         ''' <returns>true if successfully loaded else false</returns>
         ''' <remarks>Does not load the list of messages</remarks>
-        Public Overridable Function Load(ByVal UserID As Integer, ByVal withArticles As Boolean) As Boolean
+        Public Overridable Function Load(ByVal UserID As Integer, ByVal withArticles As Boolean) As Boolean Implements IMailboxList.Load
         End Function
 
         Public Overridable Function Load(ByVal withArticles As Boolean) As Boolean Implements IMailboxList.Load
@@ -130,7 +130,7 @@ Namespace Email
         ''' </summary>
         ''' <returns>true if successfull else false</returns>
         ''' <remarks></remarks>
-        Public Overridable Function Save() As Boolean
+        Public Overridable Function Save() As Boolean Implements IMailboxList.Save
         End Function
 
         ''' <summary>

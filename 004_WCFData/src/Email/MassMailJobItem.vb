@@ -25,7 +25,7 @@ Namespace Email
             End Set
         End Property
 
-        Public Overrides Function ToString() As String Implements IMassMailJobItem.ToString
+        Public Overrides Function ToString() As String
             Return EmailAddress
         End Function
 

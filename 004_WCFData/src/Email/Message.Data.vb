@@ -7,7 +7,7 @@ Imports System.Net.Mime.ContentType
 Imports System.IO
 Imports SautinSoft.RtfToHtml
 Imports SautinSoft.HtmlToRtf
-Imports WCFData.Config
+Imports BELRAVEL
 Imports WCFData.Util
 Imports System.Xml.Serialization
 
@@ -166,7 +166,7 @@ Partial Public Class Message
     ''' Walks four levels up the parent chain, so it throws NullReferenceException when the message
     ''' is not attached to a list.
     ''' </summary>
-    Public ReadOnly Property Mailbox() As BELRAVEL.BELRAVELInterfaces.IMailbox
+    Public ReadOnly Property Mailbox() As BELRAVEL.BELRAVELInterfaces.IMailbox Implements BELRAVEL.BELRAVELInterfaces.IMessage.Mailbox
 
         Get
             Return Parent.Parent.Parent.Parent
@@ -216,7 +216,7 @@ Partial Public Class Message
     ''' <summary>
     ''' Parses tags from an email message
     ''' </summary>
-    Public Overridable Function ParseTags() As Boolean
+    Public Overridable Function ParseTags() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IMessage.ParseTags
 
         Return False
     End Function
@@ -568,7 +568,7 @@ Partial Public Class Message
     ''' it, and only attachments already in the list count toward the limit. The message must be
     ''' attached so that Mailbox resolves.
     ''' </summary>
-    Public Overridable Function NewAttachment(ByVal Filename As String) As BELRAVEL.BELRAVELInterfaces.IMessageAttachment
+    Public Overridable Function NewAttachment(ByVal Filename As String) As BELRAVEL.BELRAVELInterfaces.IMessageAttachment Implements BELRAVEL.BELRAVELInterfaces.IMessage.NewAttachment
 
         Dim ext As String
         For Each ext In Mailbox.ForbiddenFileExtensions
@@ -671,7 +671,7 @@ Partial Public Class Message
 
 #Region " TypeText "
 
-    Public ReadOnly Property TypeText() As String
+    Public ReadOnly Property TypeText() As String Implements BELRAVEL.BELRAVELInterfaces.IMessage.TypeText
         Get
             Select Case Type
                 Case eMailMessageType.OutgoingForwarded : Return "Outgoing - Forwarded"
@@ -852,7 +852,7 @@ Partial Public Class Message
 
 #Region " HeaderText "
 
-    Public ReadOnly Property HeaderText() As String
+    Public ReadOnly Property HeaderText() As String Implements BELRAVEL.BELRAVELInterfaces.IMessage.HeaderText
         Get
             ' Field values are inserted as they are, with <br> separators, so the header is meant
             ' for an HTML body.
@@ -866,7 +866,7 @@ Partial Public Class Message
 
 #End Region
 
-    Public Overridable Function GetBinaryMIME() As Byte() Implements BELRAVEL.BELRAVELInterfaces.IMessage.ToMIMEFormat
+    Public Overridable Function GetBinaryMIME() As Byte() Implements BELRAVEL.BELRAVELInterfaces.IMessage.GetBinaryMIME
         Return Nothing
     End Function
 
@@ -876,7 +876,7 @@ Partial Public Class Message
     ''' byte so the reader knows whether the feedback list, body and tag parser flag follow.
     ''' MetaData omits all three, and every other level writes them.
     ''' </summary>
-    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.ISingleBase.WriteTo
+    Public Sub WriteTo(ByVal bw As System.IO.BinaryWriter, ByVal DetailLevel As BELRAVEL.eDetailLevel) Implements BELRAVEL.BELRAVELInterfaces.IMessage.WriteTo
         bw.Write(CType(DetailLevel, Byte))
         bw.Write(Me._messageID)
         bw.Write(Me._oldID)
@@ -1031,7 +1031,7 @@ Partial Public Class Message
     ''' than through the properties, so the setters do not switch Status to Modified during loading.
     ''' The stored Status is applied last.
     ''' </summary>
-    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IMessageList) Implements BELRAVEL.ISingleBase.ReadFrom
+    Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IMessageList) Implements BELRAVEL.BELRAVELInterfaces.IMessage.ReadFrom
         _Parent = parent
         Dim DetailLevel As eDetailLevel = CType(br.ReadByte, eDetailLevel)
         Me._messageID = br.ReadInt32
@@ -1134,7 +1134,7 @@ Partial Public Class Message
     End Sub
 
     Private _oldID As Integer
-    Public Property oldID() As Integer Implements BELRAVEL.IOldDataID.oldID
+    Public Property oldID() As Integer Implements BELRAVEL.BELRAVELInterfaces.IMessage.oldID
         Get
             Return _oldID
         End Get
@@ -1147,7 +1147,7 @@ Partial Public Class Message
     ''' Overridable so a subclass can supply its own parser. ReadFrom relies on this method also
     ''' storing the parser in _tagParser.
     ''' </summary>
-    Public Overridable Function CreateTagParser() As BELRAVEL.BELRAVELInterfaces.IEmailTagParser
+    Public Overridable Function CreateTagParser() As BELRAVEL.BELRAVELInterfaces.IEmailTagParser Implements BELRAVEL.BELRAVELInterfaces.IMessage.CreateTagParser
         _tagParser = New EmailTagParser
         Return _tagParser
     End Function

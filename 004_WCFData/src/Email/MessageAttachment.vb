@@ -18,7 +18,7 @@ Namespace Email
 		End Property
 
 		Private _attachment As Byte()
-		Public Property Content() As Byte()
+		Public Property Content() As Byte() Implements BELRAVEL.BELRAVELInterfaces.IMessageAttachment.Content
 			Get
 				Return _attachment
 			End Get
@@ -38,7 +38,7 @@ Namespace Email
 		End Property
 
 		Private _name As String
-		Public Property Name() As String
+		Public Property Name() As String Implements BELRAVEL.BELRAVELInterfaces.IMessageAttachment.Name
 			Get
 				Return _name
 			End Get
@@ -48,7 +48,7 @@ Namespace Email
 		End Property
 
 		Private _downloadPath As String
-		Public Property DownloadPath() As String
+		Public Property DownloadPath() As String Implements BELRAVEL.BELRAVELInterfaces.IMessageAttachment.DownloadPath
 			Get
 				Return _downloadPath
 			End Get
@@ -58,7 +58,7 @@ Namespace Email
 		End Property
 
 		Private _parent As BELRAVEL.BELRAVELInterfaces.IMessage
-		Public Property Parent() As BELRAVEL.BELRAVELInterfaces.IMessage
+		Public Property Parent() As BELRAVEL.BELRAVELInterfaces.IMessage Implements BELRAVEL.BELRAVELInterfaces.IMessageAttachment.Parent
 			Get
 				Return _parent
 			End Get
@@ -102,7 +102,7 @@ Namespace Email
             bw.Write(CInt(Me.Status))
         End Sub
 
-        Public Sub ReadFrom(ByVal br As BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IMessage)
+        Public Sub ReadFrom(ByVal br As BinaryReader, ByVal parent As BELRAVEL.BELRAVELInterfaces.IMessage) Implements BELRAVEL.BELRAVELInterfaces.IMessageAttachment.ReadFrom
             Dim dl As eDetailLevel
             _parent = parent
 

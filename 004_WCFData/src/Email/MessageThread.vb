@@ -31,7 +31,7 @@ Namespace Email
 		End Property
 
 		Private _oldID As Integer
-		Public Property OldID() As Integer
+		Public Property OldID() As Integer Implements BELRAVEL.BELRAVELInterfaces.IMessageThread.OldID
 			Get
 				Return _oldID
 			End Get
@@ -135,7 +135,7 @@ Namespace Email
         End Property
 
         Private _contactID As Integer
-        Public Property ContactID() As Integer
+        Public Property ContactID() As Integer Implements BELRAVEL.BELRAVELInterfaces.IMessageThread.ContactID
             Get
                 Return _contactID
             End Get
@@ -162,11 +162,11 @@ Namespace Email
             End Get
         End Property
 
-        Public Overridable Function Save() As Boolean
+        Public Overridable Function Save() As Boolean Implements BELRAVEL.BELRAVELInterfaces.IMessageThread.Save
             Return False
         End Function
 
-        Public Function FullThread() As String
+        Public Function FullThread() As String Implements BELRAVEL.BELRAVELInterfaces.IMessageThread.FullThread
             Dim msb As StringBuilder = New StringBuilder
             Dim msg As Message
             Dim strUser As String

@@ -14,7 +14,7 @@ Public Class MessageThreadList
     Protected _parent As BELRAVELInterfaces.IMailbox
     Protected lockList As New Object
 
-    Public Function Count() As Long Implements MarshalByRefList.Count
+    Public Function Count() As Long Implements BELRAVELInterfaces.IMessageThreadList.Count
 
         Return all.Count
 
@@ -26,7 +26,7 @@ Public Class MessageThreadList
 
     End Function
 
-    Public Function GetList() As System.Collections.ArrayList Implements MarshalByRefList.GetList
+    Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IMessageThreadList.GetList
 
         ' pelo o ponteiro, em uma multihread, é possível que 
         ' algum outro processo adicione um novo medio, e deletemos, cujo id é zero
@@ -40,7 +40,7 @@ Public Class MessageThreadList
 
     End Function
 
-    Public ReadOnly Property IsDirty() As Boolean Implements MarshalByRefList.IsDirty
+    Public ReadOnly Property IsDirty() As Boolean Implements BELRAVELInterfaces.IMessageThreadList.IsDirty
         Get
             SyncLock Me.lockList
                 For Each x As MessageThread In Me.all
@@ -57,7 +57,7 @@ Public Class MessageThreadList
     ''' <summary>
     ''' Linear search that returns the first match, or Nothing when no thread has that ID.
     ''' </summary>
-    Public ReadOnly Property Item(ByVal id As Long) As BELRAVELInterfaces.IMessageThread Implements MarshalByRefList.Item
+    Public ReadOnly Property Item(ByVal id As Long) As BELRAVELInterfaces.IMessageThread Implements BELRAVELInterfaces.IMessageThreadList.Item
         Get
             SyncLock Me.lockList
                 For Each x As MessageThread In Me.all
