@@ -186,6 +186,7 @@ Namespace Email
         Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IEmailTemplate) Implements BI.IEmailTag.ReadFrom
             ' Fields are assigned directly, so reading does not mark the tag dirty. Status is
             ' taken from the stream last.
+            Me._parent = parent
             Me._Desc = br.ReadString
             Me._id = br.ReadInt32
             Me._name = br.ReadString

@@ -123,6 +123,7 @@ Namespace Email
         Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IMessage) Implements BI.IFeedback.ReadFrom
             ' Consumes the detail-level byte that WriteTo writes first, keeping the stream
             ' aligned.
+            Me._parent = parent
             Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)
             Me._dt = Date.FromBinary(br.ReadInt64)
             ' An existing Question object is reused and overwritten; otherwise a new

@@ -191,7 +191,7 @@ Namespace Email
                     Return "Is"
                 Case eEmailMarketingCondition.IsNot
                     Return "Is Not"
-                Case eEmailMarketingCondition.Equals
+                Case eEmailMarketingCondition.Contains
                     Return "Contains"
                 Case eEmailMarketingCondition.NotEquals
                     Return "Doesn't Contain"
@@ -203,7 +203,7 @@ Namespace Email
                 Case eEmailMarketingCondition.GreaterThan
                     Return "Greater Than"
                 Case eEmailMarketingCondition.LessThan
-                    Return "Less Tnan"
+                    Return "Less Than"
 
                 Case eEmailMarketingCondition.IsEmpty
                     Return "Empty"
