@@ -10,7 +10,7 @@ Public Class EmailTests
         Dim sent = Msg(eMailMessageType.Outgoing, "sent"), draft = Msg(eMailMessageType.Outgoing, "draft")
         Dim filed = Msg(eMailMessageType.Incoming, "filed")
         junk.IsMarkedJunk = True : draft.IsDraft = True : filed.Folder = folder
-        old.DeleteBy = New Users.SimpleUser(1, "u")
+        old.DeleteBy = Fake(Of ISimpleUser)()
         SetField(sent, "_sendDate", #1/1/2020#)
         Dim b = Box(Msg(eMailMessageType.Incoming, "Invoice"), junk, old, sent, Msg(eMailMessageType.Outgoing, "queued"), draft, filed)
 
@@ -86,6 +86,13 @@ Public Class EmailTests
                      orig.CreateDate.ToShortTimeString & "<br>To: b@y.com<br>Subject: Hi", orig.HeaderText)
         list.Sort()
         Assert.Equal("Fw: Hi,Re: Hi,Hi", Subjects(list))
+    End Sub
+
+    <Fact>
+    Public Sub NewMessageFromTemplateTakesSubjectAndBodyBeforeTheLayout()
+        Dim t As New EmailTemplate With {.Subject = "Welcome", .RawMessage = "<p>Hi</p>******HERE STARTS LAYOUT******<p>layout</p>"}
+        Dim m = New TestMessageList().NewMessage(eMailMessageType.Email, t)
+        Assert.Equal({"Welcome", "<p>Hi</p>"}, {m.Subject, m.Body})
     End Sub
 
     <Fact>
