@@ -279,8 +279,9 @@ Public Class EmailTests
         Assert.Empty(pMin.Errors)
     End Sub
 
-    <Fact(Skip:="Needs issue 4's TextConverter: check after the merge")>
+    <Fact>
     Public Sub ValidateWithoutHtmlRejectsMarkup()
+        ' Runs through issue 4's TextConverter (checked against a trial merge with wcfcore).
         Dim m As New Message With {.SendTo = "a@x.com", .SenderEmail = "me@x.com", .Body = "plain text"}
         Assert.True(m.Validate(0))
         m.Body = "<b>bold</b> text"
