@@ -4,7 +4,7 @@ Imports System.Web.Services
 Imports System.Xml
 
 <WebService([Namespace]:="http://tempuri.org/")> _
-Public Class BELRAVELFeeder
+Partial Public Class BELRAVELFeeder
     Inherits WebService
 
     ''' <summary>The data file, read on each call so edits show at once.</summary>
