@@ -7,7 +7,7 @@ Namespace feederService
     ''' Holds only the web methods ClientDomain calls; CurrentConfiguration.WrapService sets Url, proxy and identity.
     ''' </summary>
     <WebServiceBinding(Name:="BELRAVELFeederSoap", [Namespace]:="http://tempuri.org/")> _
-    Public Class BELRAVELFeeder
+    Partial Public Class BELRAVELFeeder
         Inherits SoapHttpClientProtocol
 
         <SoapDocumentMethod("http://tempuri.org/GetAuctionTemplateDefault")> _
