@@ -85,6 +85,18 @@ Namespace Business.Config
             End Get
         End Property
 
+        ''' <summary>
+        ''' Sends the sign-up wizard's "key~value" lines to the service the credentials name, through this proxy server.
+        ''' Action 1 returns the account, contact and note IDs; action 2 (create) the seconds its store build takes;
+        ''' action 4 the seconds that build has left, "0" once done.
+        ''' </summary>
+        Public Function UploadLauncherData(ByVal Credentials As Credentials, ByVal Data As String()) As String()
+            Dim f As New feederService.BELRAVELFeeder
+            f.Url = Credentials.ServiceUri.AbsoluteUri
+            f.Proxy = ProxyObject
+            Return f.UploadLauncherData(Data)
+        End Function
+
         Public Function SaveLocalSettings() As Boolean Implements IConfigMgr.SaveLocalSettings
             Throw New NotSupportedException
         End Function
