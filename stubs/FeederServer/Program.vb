@@ -1,5 +1,7 @@
 ' Stand-in for the feeder web server: serves this folder's BELRAVELFeeder.asmx on http://127.0.0.1:8765/ through
-' Mono's own ASP.NET runtime (an HttpListener hands each request to HttpRuntime in an ASP.NET application domain).
+' Mono's own ASP.NET runtime (an HttpListener hands each request to HttpRuntime in an ASP.NET application domain),
+' and the components' zips the user's menus point at (downloads/NAME.zip).
+Imports System.IO.Compression
 Imports System.Net
 Imports System.Runtime.InteropServices
 Imports System.Threading
@@ -18,6 +20,11 @@ Module Program
         Do
             Dim c As HttpListenerContext = listener.GetContext()
             Try
+                Dim page As String = c.Request.Url.AbsolutePath.TrimStart("/"c)
+                If page.StartsWith("downloads/") AndAlso page.EndsWith(".zip") Then
+                    SendZip(c.Response, Path.Combine(Path.GetDirectoryName(appFolder), Path.GetFileNameWithoutExtension(page), "bin"))
+                    Continue Do
+                End If
                 Dim body As New MemoryStream
                 c.Request.InputStream.CopyTo(body)
                 Dim headers As String()() = c.Request.Headers.AllKeys.Select(Function(k) New String() {k, c.Request.Headers(k)}).ToArray
@@ -32,6 +39,32 @@ Module Program
             End Try
             c.Response.Close()
         Loop
+    End Sub
+
+    ''' <summary>
+    ''' Answers downloads/NAME.zip with the files of stubs/NAME/bin zipped (an entry for each folder first, since the
+    ''' launcher's unzipping makes no folder of its own), or 404 when there is no such folder.
+    ''' </summary>
+    Sub SendZip(ByVal Response As HttpListenerResponse, ByVal Folder As String)
+        If Not Directory.Exists(Folder) Then
+            Response.StatusCode = 404
+        Else
+            Dim zip As New MemoryStream
+            Using z As New ZipArchive(zip, ZipArchiveMode.Create, True)
+                For Each d As String In Directory.GetDirectories(Folder, "*", SearchOption.AllDirectories)
+                    z.CreateEntry(d.Substring(Folder.Length + 1).Replace("\"c, "/"c) & "/")
+                Next
+                For Each f As String In Directory.GetFiles(Folder, "*", SearchOption.AllDirectories)
+                    Using s As Stream = z.CreateEntry(f.Substring(Folder.Length + 1).Replace("\"c, "/"c)).Open, fs As FileStream = File.OpenRead(f)
+                        fs.CopyTo(s)
+                    End Using
+                Next
+            End Using
+            Response.ContentType = "application/zip"
+            Response.ContentLength64 = zip.Length
+            zip.WriteTo(Response.OutputStream)
+        End If
+        Response.Close()
     End Sub
 End Module
 
