@@ -5,6 +5,7 @@ Imports ClientDomain.Business.Marketplace
 ''' <summary>
 ''' The settings and the calls to the feeder stand-in, which stubs/FeederServer/start.sh starts.
 ''' </summary>
+<Collection("Feeder")>
 Public Class FeederTests
     Private Const Url As String = "http://127.0.0.1:8765"
 
