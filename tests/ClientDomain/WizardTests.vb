@@ -5,7 +5,7 @@ Imports ClientDomain.Business.Lookup
 ''' <summary>
 ''' The sign-up wizard's lookups and requests through the feeder stand-in (stubs/FeederServer/start.sh starts it).
 ''' </summary>
-<Collection("CurrentConfiguration")>
+<Collection("Feeder")>
 Public Class WizardTests
     Private Const Url As String = "http://127.0.0.1:8765"
     Private Shared ReadOnly Creds As New Credentials("000", "launcherRequest", New Uri(Url & "/BELRAVELFeeder.asmx?sn=launcher&uid=0"))
