@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Answers the modal windows a launcher job opens (message boxes, input boxes, the program's own dialogs) in turn,
 ''' as a user would click them, and keeps their texts. A String step clicks the button of that text; a
-''' Func(Of Form, Boolean) step handles the window itself and returns True when done with it.
+''' function step (Form to Boolean) handles the window itself and returns True when done with it.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -30,7 +30,7 @@ Public Class Dialogs
             If TypeOf answer Is String Then
                 done = Click(f, CStr(answer))
             Else
-                done = CType(answer, Func(Of Form, Boolean))(f)
+                done = CBool(CType(answer, [Delegate]).DynamicInvoke(f))
             End If
             If Not done Then
                 Texts.RemoveAt(Texts.Count - 1)
