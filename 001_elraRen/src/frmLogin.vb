@@ -342,7 +342,7 @@ Retrying:
         If Not mnu Is Nothing Then
             ' Start selected framework
             Dim p As New Process
-            Dim psi As New ProcessStartInfo(My.Application.Info.DirectoryPath & "\" & ar.GetValue("entryFolder", GetType(String)) & "\" & mnu.Path, """" & fileName & """ """ & fileName2 & """")
+            Dim psi As New ProcessStartInfo(IO.Path.GetFullPath(My.Application.Info.DirectoryPath & "\" & ar.GetValue("entryFolder", GetType(String)) & "\" & mnu.Path), """" & fileName & """ """ & fileName2 & """")
             p.StartInfo = psi
             p.Start()
             Close()
