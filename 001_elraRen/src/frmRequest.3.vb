@@ -100,8 +100,8 @@ Partial Public Class frmRequest
         ' CDate of an empty value throws. Step 4 sets it one month ahead on first load.
         col.Add("ccdt~" & CDate(dtExpDate.Value).Month & "/" & CDate(dtExpDate.Value).Day & "/" & CDate(dtExpDate.Value).Year)
 
-        If Not selectedPackage Is Nothing Then
-            ' Expects at least three entries whenever the list is not Nothing.
+        If Not selectedPackage Is Nothing AndAlso selectedPackage.Count > 0 Then
+            ' Three entries whenever the list has any; the custom plan's empty list is sent as no package.
             col.Add("package~" & selectedPackage(0) & "," & selectedPackage(1) & "," & selectedPackage(2))
         Else
             col.Add("package~")
