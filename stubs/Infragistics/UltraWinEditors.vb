@@ -200,12 +200,15 @@ Namespace Win.UltraWinEditors
         End Sub
     End Class
 
-    ''' <summary>A combo box whose items are ValueListItems; ValueChanged follows every change of the selection.</summary>
+    ''' <summary>A combo box whose items are ValueListItems; ValueChanged follows every change of the selection.
+    ''' NullText shows in grey over the box while it is empty and not being typed in; a click on it opens the list.</summary>
     Public Class UltraComboEditor
         Inherits ComboBox
         Implements ISupportInitialize
 
         Private ReadOnly look As AppearanceSlot
+        Private WithEvents cue As New Label With {.TextAlign = ContentAlignment.MiddleLeft, .Visible = False}
+        Private _nullText As String
 
         Public Event ValueChanged As EventHandler
         Public Event EditorButtonClick As EventHandler(Of EditorButtonEventArgs)
@@ -219,9 +222,58 @@ Namespace Win.UltraWinEditors
         Public Shadows ReadOnly Property Items As ValueListItemsCollection
         Public ReadOnly Property ButtonsLeft As EditorButtonsCollection
         Public Property DisplayStyle As EmbeddableElementDisplayStyle
-        Public Property NullText As String
         Public Property NullTextAppearance As Appearance
         Public Property DropDownButtonDisplayStyle As ButtonDisplayStyle
+
+        Public Property NullText As String
+            Get
+                Return _nullText
+            End Get
+            Set(value As String)
+                _nullText = value
+                ShowNullText()
+            End Set
+        End Property
+
+        Private Sub ShowNullText()
+            cue.Text = _nullText
+            cue.ForeColor = If(NullTextAppearance Is Nothing OrElse NullTextAppearance.ForeColor.IsEmpty, Color.Gray, NullTextAppearance.ForeColor)
+            cue.BackColor = BackColor
+            cue.SetBounds(2, 2, Math.Max(0, Width - SystemInformation.VerticalScrollBarWidth - 4), Math.Max(0, Height - 4))
+            cue.Visible = _nullText <> "" AndAlso Text = "" AndAlso Not (MyBase.DropDownStyle = ComboBoxStyle.DropDown AndAlso ContainsFocus)
+            If cue.Visible Then cue.BringToFront()
+        End Sub
+
+        Private Sub cue_MouseDown(sender As Object, e As MouseEventArgs) Handles cue.MouseDown
+            Focus()
+            DroppedDown = True
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If cue.Parent Is Nothing Then Controls.Add(cue)
+            ShowNullText()
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            ShowNullText()
+        End Sub
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            ShowNullText()
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            ShowNullText()
+        End Sub
+
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            ShowNullText()
+        End Sub
 
         Public Property Appearance As Appearance
             Get
@@ -261,6 +313,7 @@ Namespace Win.UltraWinEditors
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
+            ShowNullText()
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
 
