@@ -88,7 +88,6 @@ Public Class WizardFormTests
         Assert.True(Dialogs.WaitFor(Function() CInt(id.GetValue(f)) > 0, 10))
     End Sub
 
-
     <Fact>
     Public Sub StoreStepTakesPurposeDomainAndProductsOrTeaReasons()
         Contact()
@@ -163,6 +162,7 @@ Public Class WizardFormTests
         f.butRequest.PerformClick()
         Assert.Empty(d.Texts)
         Assert.Equal("00:00:03", f.lblRemaining.Text)
+        Assert.True(Dialogs.WaitFor(Function() f.lblRemaining.Text = "00:00:01", 5))
         WaitForStep6()
         Assert.Equal({"admin", "admin"}, {f.lblUsername.Text, login.txtUsername.Text})
         Assert.Equal(f.lblPassword.Text, login.txtPassword.Text)
