@@ -201,7 +201,7 @@ Namespace Win.UltraWinEditors
     End Class
 
     ''' <summary>A combo box whose items are ValueListItems; ValueChanged follows every change of the selection.
-    ''' NullText shows in grey over the box while it is empty and not being typed in; a click on it opens the list.</summary>
+    ''' NullText shows in grey over the box while it is empty and not being typed in; a click on it focuses the box (and opens a fixed list).</summary>
     Public Class UltraComboEditor
         Inherits ComboBox
         Implements ISupportInitialize
@@ -246,7 +246,7 @@ Namespace Win.UltraWinEditors
 
         Private Sub cue_MouseDown(sender As Object, e As MouseEventArgs) Handles cue.MouseDown
             Focus()
-            DroppedDown = True
+            DroppedDown = MyBase.DropDownStyle = ComboBoxStyle.DropDownList
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
