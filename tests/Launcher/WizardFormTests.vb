@@ -7,19 +7,28 @@ Imports elraRen
 ''' </summary>
 <Collection("Feeder")>
 Public Class WizardFormTests
-    Implements IDisposable
-
     Private Const Required As String = "Please fill out all required fields before continue."
-    Private ReadOnly login As frmLogin = OpenLogin()
-    Private ReadOnly f As New frmRequest(login)
-    Private ReadOnly d As Dialogs
+    Private login As frmLogin
+    Private f As frmRequest
+    Private d As Dialogs
 
-    Public Sub New()
+    ''' <summary>Runs a test on the login window and the wizard opened from it, all on the test's own thread (a
+    ''' window's timers and messages belong to the thread that made it), and closes them afterwards.</summary>
+    Private Sub Run(ByVal Test As Action)
+        login = OpenLogin()
+        f = New frmRequest(login)
         ' Message boxes take OK, the error window Continue; either way the text is kept.
         d = New Dialogs(Enumerable.Repeat(New Func(Of Form, Boolean)(Function(w) Dialogs.Click(w, "OK") OrElse Dialogs.Click(w, "Continue")), 20).ToArray)
-        f.txtEmail2.ContextMenu = New ContextMenu()
-        f.Show()
-        Application.DoEvents()
+        Try
+            f.txtEmail2.ContextMenu = New ContextMenu()
+            f.Show()
+            Application.DoEvents()
+            Test()
+        Finally
+            f.Dispose()
+            login.Dispose()
+            d.Dispose()
+        End Try
     End Sub
 
     Private Shared Sub Pick(ByVal Box As UltraComboEditor, ByVal Text As String)
@@ -72,133 +81,143 @@ Public Class WizardFormTests
 
     <Fact>
     Public Sub ContactStepChecksItsFieldsThenUploadsAndGetsIds()
-        Assert.Equal(Required, [Next]())
-        Assert.Equal(Required, Contact(Phone:="1111111"))
-        f.txtPhone.Text = "555-123-4567" : f.txtEmail2.Text = "ann@acme.org"
-        Assert.Equal(Required, [Next]())
-        f.txtEmail.Text = "ann@acme" : f.txtEmail2.Text = "ann@acme"
-        Assert.Equal(Required, [Next]())
-        f.txtEmail.Text = "ann@acme.com" : f.txtEmail2.Text = "ann@acme.com" : f.txtLast.Text = "O'Neil"
-        Assert.Equal("Name is not valid.", [Next]())
-        Assert.Equal(0, f.tab.SelectedTab.Index)
-        f.txtLast.Text = "Lee"
-        Assert.Equal("", [Next]())
-        Assert.Equal(1, f.tab.SelectedTab.Index)
-        Dim id = GetType(frmRequest).GetField("accountID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Assert.True(Dialogs.WaitFor(Function() CInt(id.GetValue(f)) > 0, 10))
+        Run(Sub()
+                Assert.Equal(Required, [Next]())
+                Assert.Equal(Required, Contact(Phone:="1111111"))
+                f.txtPhone.Text = "555-123-4567" : f.txtEmail2.Text = "ann@acme.org"
+                Assert.Equal(Required, [Next]())
+                f.txtEmail.Text = "ann@acme" : f.txtEmail2.Text = "ann@acme"
+                Assert.Equal(Required, [Next]())
+                f.txtEmail.Text = "ann@acme.com" : f.txtEmail2.Text = "ann@acme.com" : f.txtLast.Text = "O'Neil"
+                Assert.Equal("Name is not valid.", [Next]())
+                Assert.Equal(0, f.tab.SelectedTab.Index)
+                f.txtLast.Text = "Lee"
+                Assert.Equal("", [Next]())
+                Assert.Equal(1, f.tab.SelectedTab.Index)
+                Dim id = GetType(frmRequest).GetField("accountID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Assert.True(Dialogs.WaitFor(Function() CInt(id.GetValue(f)) > 0, 10))
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub StoreStepTakesPurposeDomainAndProductsOrTeaReasons()
-        Contact()
-        Assert.False(f.txtDomain.Enabled)
-        Assert.Equal(Required, [Next]())
-        CType(f.optPurpose.Controls(1), RadioButton).PerformClick()
-        Assert.Equal("Store Name", f.lblDomain.Text)
-        CType(f.optPurpose.Controls(0), RadioButton).PerformClick()
-        f.txtDomain.Text = "www.acme.com" : Pick(f.cboOnline, "Immediately")
-        Assert.Equal(Required, [Next]())
-        f.chkProduct3.Checked = True
-        Assert.Equal("", [Next]())
-        Assert.Equal("http://www.acme.com", f.txtDomain.Text)
-        Assert.Equal("store", f.tabCompany.SelectedTab.Key)
-        f.butPrev.PerformClick()
-        CType(f.optPurpose.Controls(3), RadioButton).PerformClick()
-        Assert.Equal("tea", f.tabStore.SelectedTab.Key)
-        Assert.Equal(Required, [Next]())
-        f.chkTea4.Checked = True
-        Assert.Equal("", [Next]())
-        Assert.Equal("tea", f.tabCompany.SelectedTab.Key)
+        Run(Sub()
+                Contact()
+                Assert.False(f.txtDomain.Enabled)
+                Assert.Equal(Required, [Next]())
+                CType(f.optPurpose.Controls(1), RadioButton).PerformClick()
+                Assert.Equal("Store Name", f.lblDomain.Text)
+                CType(f.optPurpose.Controls(0), RadioButton).PerformClick()
+                f.txtDomain.Text = "www.acme.com" : Pick(f.cboOnline, "Immediately")
+                Assert.Equal(Required, [Next]())
+                f.chkProduct3.Checked = True
+                Assert.Equal("", [Next]())
+                Assert.Equal("http://www.acme.com", f.txtDomain.Text)
+                Assert.Equal("store", f.tabCompany.SelectedTab.Key)
+                f.butPrev.PerformClick()
+                CType(f.optPurpose.Controls(3), RadioButton).PerformClick()
+                Assert.Equal("tea", f.tabStore.SelectedTab.Key)
+                Assert.Equal(Required, [Next]())
+                f.chkTea4.Checked = True
+                Assert.Equal("", [Next]())
+                Assert.Equal("tea", f.tabCompany.SelectedTab.Key)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub CompanyStepWantsSkusAndRevenueAndNoAutomotiveStoreUnder10000Skus()
-        Contact() : Store(3)
-        f.chkProduct2.Checked = True
-        Assert.Equal(Required, [Next]())
-        Assert.Equal("Automotive Store cannot have less than 1000 SKUs.", Company("501 - 1,000"))
-        Assert.Equal("", Company("1,001 - 10,000"))
-        Assert.Equal(3, f.tab.SelectedTab.Index)
+        Run(Sub()
+                Contact() : Store(3)
+                f.chkProduct2.Checked = True
+                Assert.Equal(Required, [Next]())
+                Assert.Equal("Automotive Store cannot have less than 1000 SKUs.", Company("501 - 1,000"))
+                Assert.Equal("", Company("1,001 - 10,000"))
+                Assert.Equal(3, f.tab.SelectedTab.Index)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub TeaAccountWantsPageviewsBudgetAndConsultingFrom40000PagesAndIsOfferedItsPlan()
-        Contact("Canada") : Store(4)
-        Assert.Equal(Required, [Next]())
-        Assert.Equal("Consulting Service available for plans with 40,000 pages and up.", TeaCompany("10,001 - 40,000", "Yes"))
-        Assert.Equal("", TeaCompany("40,001 - 150,000", "Yes"))
-        Assert.Equal(" $999 /mo - Up to 150k pageviews", f.lblPlan.Text)
-        Assert.Equal("Create Account", f.butRequest.Text)
-        Assert.Equal(3, f.cboState.Items.Count)
-        f.Close()
-        Assert.True(f.IsDisposed)
+        Run(Sub()
+                Contact("Canada") : Store(4)
+                Assert.Equal(Required, [Next]())
+                Assert.Equal("Consulting Service available for plans with 40,000 pages and up.", TeaCompany("10,001 - 40,000", "Yes"))
+                Assert.Equal("", TeaCompany("40,001 - 150,000", "Yes"))
+                Assert.Equal(" $999 /mo - Up to 150k pageviews", f.lblPlan.Text)
+                Assert.Equal("Create Account", f.butRequest.Text)
+                Assert.Equal(3, f.cboState.Items.Count)
+                f.Close()
+                Assert.True(f.IsDisposed)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub SubscriptionStepOffersThePlanCardTypesAndStatesAndChecksTheBilling()
-        Contact() : Store(1) : Company("1,001 - 10,000")
-        Assert.Equal(" $699 /mo - Pro Professional", f.lblPlan.Text)
-        Assert.Equal("Create Your Store", f.butRequest.Text)
-        Assert.Equal(4, f.cboCCName.Items.Count)
-        Assert.Equal(4, f.cboState.Items.Count)
-        Assert.False(f.txtCcNumber.Enabled)
-        Pick(f.cboCCName, "American Express")
-        Assert.True(f.txtCcNumber.Enabled)
-        Assert.Equal("9999 999999 99999", f.txtCcNumber.InputMask)
-        f.txtAddress1.Text = "1 Main St" : f.cboCity.Text = "Miami" : Pick(f.cboState, "Florida") : f.txtZip.Text = "33101"
-        f.chkAgree.Checked = True
-        f.butRequest.PerformClick()
-        Assert.Equal(Required, d.Texts.Last)
-        Assert.Equal(3, f.tab.SelectedTab.Index)
+        Run(Sub()
+                Contact() : Store(1) : Company("1,001 - 10,000")
+                Assert.Equal(" $699 /mo - Pro Professional", f.lblPlan.Text)
+                Assert.Equal("Create Your Store", f.butRequest.Text)
+                Assert.Equal(4, f.cboCCName.Items.Count)
+                Assert.Equal(4, f.cboState.Items.Count)
+                Assert.False(f.txtCcNumber.Enabled)
+                Pick(f.cboCCName, "American Express")
+                Assert.True(f.txtCcNumber.Enabled)
+                Assert.Equal("9999 999999 99999", f.txtCcNumber.InputMask)
+                f.txtAddress1.Text = "1 Main St" : f.cboCity.Text = "Miami" : Pick(f.cboState, "Florida") : f.txtZip.Text = "33101"
+                f.chkAgree.Checked = True
+                f.butRequest.PerformClick()
+                Assert.Equal(Required, d.Texts.Last)
+                Assert.Equal(3, f.tab.SelectedTab.Index)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub CreatedStoreIsBuiltWhileTheTimeCountsDownAndItsLoginGoesToTheLoginWindow()
-        Contact() : Store(2) : Company("Over 50,000")
-        Assert.Equal(" Custom Plan - Please call", f.lblPlan.Text)
-        Pick(f.cboCCName, "Visa") : f.txtCcNumber.Text = "4111111111111111"
-        f.txtAddress1.Text = "1 Main St" : f.cboCity.Text = "Miami" : Pick(f.cboState, "Florida") : f.txtZip.Text = "33101"
-        f.chkAgree.Checked = True
-        f.butRequest.PerformClick()
-        Assert.Empty(d.Texts)
-        Assert.Equal("00:00:03", f.lblRemaining.Text)
-        Assert.True(Dialogs.WaitFor(Function() f.lblRemaining.Text = "00:00:01", 5))
-        WaitForStep6()
-        Assert.Equal({"admin", "admin"}, {f.lblUsername.Text, login.txtUsername.Text})
-        Assert.Equal(f.lblPassword.Text, login.txtPassword.Text)
-        f.butClose.PerformClick()
-        Assert.True(f.IsDisposed)
+        Run(Sub()
+                Contact() : Store(2) : Company("Over 50,000")
+                Assert.Equal(" Custom Plan - Please call", f.lblPlan.Text)
+                Pick(f.cboCCName, "Visa") : f.txtCcNumber.Text = "4111111111111111"
+                f.txtAddress1.Text = "1 Main St" : f.cboCity.Text = "Miami" : Pick(f.cboState, "Florida") : f.txtZip.Text = "33101"
+                f.chkAgree.Checked = True
+                f.butRequest.PerformClick()
+                Assert.Empty(d.Texts)
+                Assert.Equal("00:00:03", f.lblRemaining.Text)
+                Assert.True(Dialogs.WaitFor(Function() f.lblRemaining.Text = "00:00:01", 5))
+                WaitForStep6()
+                Assert.Equal({"admin", "admin"}, {f.lblUsername.Text, login.txtUsername.Text})
+                Assert.Equal(f.lblPassword.Text, login.txtPassword.Text)
+                f.butClose.PerformClick()
+                Assert.True(f.IsDisposed)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ClosingAtSubscriptionFromTheUsOffersToCreateWithoutACard()
-        Contact() : Store(4) : TeaCompany("40,001 - 150,000", "No")
-        f.Close()
-        Assert.True(f.Visible)
-        Assert.Equal("recover", f.tab.SelectedTab.Key)
-        Assert.False(f.butPrev.Enabled)
-        f.butRecoverYes.PerformClick()
-        WaitForStep6()
-        Assert.Equal("tea", login.txtUsername.Text)
-        Assert.Empty(d.Texts)
+        Run(Sub()
+                Contact() : Store(4) : TeaCompany("40,001 - 150,000", "No")
+                f.Close()
+                Assert.True(f.Visible)
+                Assert.Equal("recover", f.tab.SelectedTab.Key)
+                Assert.False(f.butPrev.Enabled)
+                f.butRecoverYes.PerformClick()
+                WaitForStep6()
+                Assert.Equal("tea", login.txtUsername.Text)
+                Assert.Empty(d.Texts)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub AlreadyHavingAStoreReturnsYesToTheLoginWindow()
-        f.Hide()
-        Dim before = login.Config
-        Using load As New Dialogs(New Func(Of Form, Boolean)(Function(w)
-                                                                 GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lnkLoad, {New LinkLabelLinkClickedEventArgs(f.lnkLoad.Links(0))})
-                                                                 Return True
-                                                             End Function))
-            Assert.Equal(DialogResult.Yes, f.ShowDialog(login))
-        End Using
-        Assert.NotSame(before, login.Config)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
-        login.Dispose()
-        d.Dispose()
+        Run(Sub()
+                f.Hide()
+                Dim before = login.Config
+                Using load As New Dialogs(New Func(Of Form, Boolean)(Function(w)
+                                                                         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lnkLoad, {New LinkLabelLinkClickedEventArgs(f.lnkLoad.Links(0))})
+                                                                         Return True
+                                                                     End Function))
+                    Assert.Equal(DialogResult.Yes, f.ShowDialog(login))
+                End Using
+                Assert.NotSame(before, login.Config)
+            End Sub)
     End Sub
 End Class
