@@ -2,8 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the modal windows a launcher job opens (message boxes, input boxes, the program's own dialogs) in turn,
-''' as a user would click them, and keeps their texts. A String step clicks the button of that text; a
-''' function step (Form to Boolean) handles the window itself and returns True when done with it.
+''' as a user would click them, and keeps their texts. A String step clicks the button of that text; a function step
+''' (Form to Boolean) handles the window itself and returns True when done with it; a window no step is left for is closed.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -25,9 +25,11 @@ Public Class Dialogs
             If Not f.Modal OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
             Dim textField = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Texts.Add(If(textField IsNot Nothing, CStr(textField.GetValue(f)), f.Text))
-            Dim answer As Object = If(steps.Count > 0, steps.Peek, "OK")
-            Dim done As Boolean
-            If TypeOf answer Is String Then
+            Dim answer As Object = If(steps.Count > 0, steps.Peek, Nothing)
+            Dim done As Boolean = True
+            If answer Is Nothing Then
+                f.Close()
+            ElseIf TypeOf answer Is String Then
                 done = Click(f, CStr(answer))
             Else
                 done = CBool(CType(answer, [Delegate]).DynamicInvoke(f))
