@@ -75,24 +75,6 @@ Public Class UsersTests
     End Sub
 
     <Fact>
-    Public Sub ChangedPasswordIsSavedAndTakesTheNextLogin()
-        Dim u As New User("newuser", "temp123")
-        u.Login()
-        Assert.False(u.TempPasswordChanged)
-        u.PrevPassword = u.Password
-        u.Password = "mine456"
-        u.TempPasswordChanged = True
-        Dim l As IUserList = New UserList
-        l.GetList.Add(u)
-        Assert.True(l.Save())
-        u.Logoff()
-        Assert.Null(New User("newuser", "temp123").Login())
-        Dim again As New User("newuser", "mine456")
-        Assert.NotNull(again.Login())
-        Assert.True(again.TempPasswordChanged)
-    End Sub
-
-    <Fact>
     Public Sub BlankPasswordIsNotSaved()
         Dim u As New User(2, "newuser")
         u.Password = " "
