@@ -4,7 +4,7 @@ Public Class MarketingTests
     Private Shared Function Camp(list As ResearchCampaignList) As IResearchCampaign
         Dim c = list.NewCampaign
         list.GetList.Add(c)
-        c.Websites.Import("a.com" & vbTab & "ann@privacy.net" & vbTab & "Ann" & vbTab & "Lee" & vbTab & "1" & vbCrLf & "b.com" & vbTab & "bob@b.com" & vbTab & "Bob" & vbTab & "Ray" & vbTab & "2", False, #1/1/2020#)
+        c.Websites.Import("a.com" & vbTab & "ann@a.com" & vbTab & "Ann" & vbTab & "Lee" & vbTab & "1" & vbCrLf & "b.com" & vbTab & "bob@b.com" & vbTab & "Bob" & vbTab & "Ray" & vbTab & "2", False, #1/1/2020#)
         c.Websites.Import("c.com", False, #1/1/2021#)
         Return c
     End Function
@@ -52,6 +52,8 @@ Public Class MarketingTests
         Assert.False(r.IsValidWebsite(w))
         r.LogicalOperator = eEmailMarketingLogicalLinkType.OrLink
         Assert.True(r.IsValidWebsite(w))
+        r.Condition = eEmailMarketingCondition.LessThan : r.Value = "9"
+        Assert.EndsWith("Website Less Than [9]", r.ToString)
     End Sub
 
     <Fact>
@@ -67,13 +69,30 @@ Public Class MarketingTests
     End Sub
 
     <Fact>
-    Public Sub FullListRunSkipsThePrivateList()
+    Public Sub FullListRunSkipsThePrivateListAndNamesItsSource()
         Dim c = Camp(New ResearchCampaignList)
+        Dim s = Seg(c, 2, eEmailMarketingCondition.EndsWith, ".com", eEmailMarketingLogicalLinkType.AndLink)
+        s.Name = "Shops"
+        c.Websites.Item("a.com").Owner.Email = "ann@whoisprivacy.net"
+        Assert.Equal("b.com,c.com", Urls(s.Websites(True, True)))
+        Assert.Equal("Shops (2 domains / 2 emails) -> Full List", s.ToString)
         Dim p = c.Segments("Private List")
         Assert.Same(p, c.Segments.PrivateListSegment)
-        Assert.Equal("a.com", Urls(p.Websites(True, True))) ' email holds "privacy"
-        Dim s = Seg(c, 2, eEmailMarketingCondition.EndsWith, ".com", eEmailMarketingLogicalLinkType.AndLink)
-        Assert.Equal("b.com,c.com", Urls(s.Websites(True, True)))
+        Assert.Equal("a.com", Urls(p.Websites(True, True)))
+    End Sub
+
+    <Fact>
+    Public Sub SavedWebsiteTakesTheServersID()
+        Dim c = Camp(New ResearchCampaignList)
+        Dim w = c.Websites.Item("c.com")
+        Dim reply As New ResearchWebsite With {.URL = w.URL, .Owner = w.Owner, .ID = 501, .OldID = w.ID}
+        Dim ms As New IO.MemoryStream, bw As New IO.BinaryWriter(ms)
+        bw.Write(1) : reply.WriteTo(bw, eDetailLevel.Full)
+        ms.Position = 0
+        c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
+        Assert.Equal(501, w.ID)
+        Assert.Same(w, c.Websites.Item(501))
+        Assert.Equal(3, c.Websites.Count)
     End Sub
 
     <Fact>
@@ -110,7 +129,7 @@ Public Class MarketingTests
         c.Websites.Import("http://B.com/x" & vbCrLf & "bad url" & vbCrLf & "d.com", False)
         Assert.Equal("a.com,b.com,c.com,d.com", Urls(c.Websites.GetList))
         Dim a = c.Websites.Item("a.com").Owner
-        Assert.Equal({"ann@privacy.net", "Ann", "Lee", "1"}, {a.Email, a.FirstName, a.LastName, a.Phone})
+        Assert.Equal({"ann@a.com", "Ann", "Lee", "1"}, {a.Email, a.FirstName, a.LastName, a.Phone})
         Assert.Equal(4, c.Owners.Count)
         c.Websites.Import("e.com", True)
         Assert.True(c.Websites.IsWebsiteExists("E.com"))
@@ -130,7 +149,11 @@ Public Class MarketingTests
     Public Sub SegmentsAndCampaignsDuplicateAndClone()
         Dim c = Camp(New ResearchCampaignList)
         Seg(c, 2, eEmailMarketingCondition.Contains, "b", eEmailMarketingLogicalLinkType.AndLink).Name = "Leads"
-        Dim n = Reload(c) ' a loaded segment holds its website list, which Duplicate reads
+        Dim dup = c.Duplicate(#1/1/2019#, #6/1/2020#) ' its segments never ran
+        Assert.Equal("a.com,b.com", Urls(dup.Websites.GetList))
+        Assert.Equal({c.ID, 3, 3, 12}, {dup.OldID, dup.Segments.Count, dup.Owners.Count, dup.Segments("Private List").Rules.Count})
+        Assert.Equal("Ann", dup.Websites.Item("a.com").Owner.FirstName)
+        Dim n = Reload(c) ' a loaded segment holds its website list, which Duplicate carries over
         Dim s = n.Segments("Leads")
         Dim k = s.Clone
         Assert.Equal({"Leads copy", "1"}, {k.Name, CStr(k.Rules.Count)})
@@ -138,10 +161,6 @@ Public Class MarketingTests
         Assert.Equal(eStatus.Copied, k.Status)
         Dim d = s.Duplicate(n.Segments)
         Assert.Equal({s.ID, 1}, {d.OldID, d.Rules.Count})
-        Dim dup = n.Duplicate(#1/1/2019#, #6/1/2020#)
-        Assert.Equal("a.com,b.com", Urls(dup.Websites.GetList))
-        Assert.Equal({n.ID, 3, 3}, {dup.OldID, dup.Segments.Count, dup.Owners.Count})
-        Assert.Equal("Ann", dup.Websites.Item("a.com").Owner.FirstName)
     End Sub
 
     <Fact>

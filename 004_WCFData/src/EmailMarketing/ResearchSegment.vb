@@ -381,7 +381,8 @@ Public Class ResearchSegment
     Public ReadOnly Property LastSource As IResearchSegment Implements IResearchSegment.LastSource
         Get
             ' Linear scan that needs Parent to be set. Returns Nothing when no segment has
-            ' LastSourceID.
+            ' LastSourceID, and for the full-list code -9999 that black lists also hold as ID.
+            If _lastSourceID = -9999 Then Return Nothing
             For Each s As IResearchSegment In Parent.GetList
                 If s.ID = LastSourceID Then Return s
             Next
@@ -499,6 +500,9 @@ Public Class ResearchSegment
         Dim rList As ResearchWebsiteList = CType(parentList.Parent.Websites, ResearchWebsiteList)
         ' Only websites found in the target list's dictAll are carried over, as those instances.
         ' The ID set is rebuilt from them, not copied.
+        ' A segment that never ran or loaded has no website list, and nothing is carried over.
+        If _Websites Is Nothing Then Return newSegment
+        newSegment._Websites = New List(Of IResearchWebsite)
         For Each w As IResearchWebsite In Me._Websites
             If rList.dictAll.ContainsKey(w.ID) Then
                 newSegment._Websites.Add(rList.dictAll(w.ID))

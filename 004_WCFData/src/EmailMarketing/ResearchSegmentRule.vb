@@ -191,7 +191,7 @@ Namespace EmailMarketing
                 Case eEmailMarketingCondition.HighlightedYellow
                     Return "Highlighted Yellow"
                 Case eEmailMarketingCondition.LessThan
-                    Return "Less Tnan"
+                    Return "Less Than"
                 Case eEmailMarketingCondition.NotEmpty
                     Return "Not Empty"
                 Case eEmailMarketingCondition.StartsWith

@@ -204,7 +204,8 @@ Public Class ResearchSegmentRuleList
     ''' <summary>
     ''' Skips websites that belong to the campaign's blacklist or private-list segment. The
     ''' blacklist segment applies neither filter, and the private-list segment applies only the
-    ''' blacklist. Each filtering segment runs its own rules before its WebsiteIDs are checked.
+    ''' blacklist. Each filtering segment runs its own rules, and a website is skipped when it is in
+    ''' the segment's WebsiteIDs or passes those rules.
     ''' </summary>
     Public Function RunRules(ByVal FullList As Boolean) As List(Of BELRAVELInterfaces.IResearchWebsite) Implements BELRAVELInterfaces.IResearchSegmentRuleList.RunRules
         Dim newWebsites As New Dictionary(Of Integer, IResearchWebsite)
@@ -212,15 +213,16 @@ Public Class ResearchSegmentRuleList
         Dim BlackList As IResearchSegment = Nothing
         Dim PrivateList As IResearchSegment = Nothing
         Dim partialList As List(Of IResearchWebsite)
+        Dim listedIDs As New HashSet(Of Integer)
 
         If Not Parent.IsBlackList Then
             BlackList = Parent.Parent.BlackListSegment
-            If Not BlackList Is Nothing Then BlackList.Rules.RunRules(True)
+            If Not BlackList Is Nothing Then listedIDs.UnionWith(BlackList.Rules.RunRules(True).Select(Function(w) w.ID))
         End If
 
         If Not Parent.IsPrivateList AndAlso Not Parent.IsBlackList Then
             PrivateList = Parent.Parent.PrivateListSegment
-            If Not PrivateList Is Nothing Then PrivateList.Rules.RunRules(True)
+            If Not PrivateList Is Nothing Then listedIDs.UnionWith(PrivateList.Rules.RunRules(True).Select(Function(w) w.ID))
         End If
 
         partialList = Parent.Parent.Parent.Websites(Not FullList, Parent)
@@ -228,6 +230,7 @@ Public Class ResearchSegmentRuleList
         For Each web As IResearchWebsite In partialList
             If Not BlackList Is Nothing AndAlso BlackList.WebsiteIDs.Contains(web.ID) Then Continue For
             If Not PrivateList Is Nothing AndAlso PrivateList.WebsiteIDs.Contains(web.ID) Then Continue For
+            If listedIDs.Contains(web.ID) Then Continue For
 
             For Each ruleGroup As List(Of IResearchSegmentRule) In ruleGroups
                 Dim pass As Boolean = True

@@ -154,15 +154,8 @@ Public Class ResearchWebsiteList
                     all.Remove(tempWebsite.URL.ToLower)
                     dictAll.Remove(tmp.OldID)
                 Else
-                    ' When the record read is fully loaded, the ID index points at that new
-                    ' object. Otherwise it points at the existing one. The URL index keeps the
-                    ' existing object in both cases.
-                    If tmp.LoadState = eState.LoadComplete Then
-                        ChangeID(tmp.OldID, tmp.ID, tmp)
-                    Else
-                        ChangeID(tmp.OldID, tmp.ID, tempWebsite)
-                    End If
-
+                    ' The existing object takes the new ID, and its ID setter moves the ID index
+                    ' to it through ChangeID. Both indexes keep the existing object.
                     tempWebsite.OldID = tmp.OldID
                     tempWebsite.ID = tmp.ID
                 End If
