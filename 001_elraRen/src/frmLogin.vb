@@ -780,6 +780,7 @@ ReTestQuestion:
 
         If HideMainForm Then
             Me.ShowInTaskbar = True
+            chkProxy.BringToFront() ' Mono makes the window anew and stacks grpProxy, added later, over chkProxy
             Me.Show()
             Application.DoEvents()
         End If

@@ -600,6 +600,9 @@ Partial Public Class frmRequest
 
     Private Sub butRecoverNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butRecoverNo.Click
         Application.Exit()
+        ' Under Mono, Exit inside this modal dialog passes over the hidden login window and ends only the
+        ' dialog's message loop, so the login window would come back; End ends the program there too.
+        End
     End Sub
 
     ''' <summary>

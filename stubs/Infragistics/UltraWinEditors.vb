@@ -201,7 +201,7 @@ Namespace Win.UltraWinEditors
     End Class
 
     ''' <summary>A combo box whose items are ValueListItems; ValueChanged follows every change of the selection.
-    ''' NullText shows in grey over the box while it is empty and not being typed in; a click on it focuses the box (and opens a fixed list).</summary>
+    ''' NullText shows in grey over the box, on the box's background, while it is empty and not being typed in; a click on it focuses the box (and opens a fixed list).</summary>
     Public Class UltraComboEditor
         Inherits ComboBox
         Implements ISupportInitialize
@@ -272,6 +272,11 @@ Namespace Win.UltraWinEditors
 
         Protected Overrides Sub OnResize(e As EventArgs)
             MyBase.OnResize(e)
+            ShowNullText()
+        End Sub
+
+        Protected Overrides Sub OnBackColorChanged(e As EventArgs)
+            MyBase.OnBackColorChanged(e)
             ShowNullText()
         End Sub
 

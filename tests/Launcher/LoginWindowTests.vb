@@ -94,7 +94,7 @@ Public Class LoginWindowTests
     End Sub
 
     <Fact>
-    Public Sub WithoutALicenceTheWizardOpensByItself()
+    Public Sub WithoutALicenceTheWizardOpensByItselfAndTheLoginWindowComesBackWhole()
         Using d As New Dialogs(Function(w)
                                    If Not TypeOf w Is elraRen.frmRequest Then Return False
                                    w.Close()
@@ -105,6 +105,8 @@ Public Class LoginWindowTests
                 f.GetType.GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                 Assert.True(Dialogs.WaitFor(Function() d.Texts.Count = 1))
                 Assert.Equal("SyreTo - Create Your Store", d.Texts(0))
+                Assert.True(f.Visible)
+                Assert.True(StackedAbove(f.chkProxy, f.grpProxy)) ' the window was made anew when it went back in the taskbar
             End Using
         End Using
     End Sub

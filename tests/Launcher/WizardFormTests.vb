@@ -83,6 +83,7 @@ Public Class WizardFormTests
     Public Sub ContactStepChecksItsFieldsThenUploadsAndGetsIds()
         Run(Sub()
                 Assert.Equal(Required, [Next]())
+                Assert.Equal(Drawing.Color.LemonChiffon, f.cboCountry.Controls.OfType(Of Label).Single(Function(l) l.Visible).BackColor) ' under "< Select One >"
                 Assert.Equal(Required, Contact(Phone:="1111111"))
                 f.txtPhone.Text = "555-123-4567" : f.txtEmail2.Text = "ann@acme.org"
                 Assert.Equal(Required, [Next]())
@@ -204,6 +205,32 @@ Public Class WizardFormTests
                 Assert.Equal("tea", login.txtUsername.Text)
                 Assert.Empty(d.Texts)
             End Sub)
+    End Sub
+
+    ''' <summary>Run by the test below in a process of its own (BELRAVEL.Tests.exe decline), as the answer ends the
+    ''' program: the login window's first activation opens the wizard, which is filled to step 4 from the United States
+    ''' and closed, and the recover offer is answered "No, Thank you". Returns 1 only when the program went on.</summary>
+    Public Shared Function DeclineTheRecoverOffer() As Integer
+        Dim t As New WizardFormTests
+        t.d = New Dialogs(New Func(Of Form, Boolean)(Function(w)
+                                                         If t.f IsNot Nothing OrElse Not TypeOf w Is frmRequest Then Return False
+                                                         t.f = CType(w, frmRequest)
+                                                         t.Contact() : t.Store(4) : t.TeaCompany("40,001 - 150,000", "No")
+                                                         t.f.Close()
+                                                         Return Dialogs.Click(t.f, "No, Thank you")
+                                                     End Function))
+        t.login = OpenLogin({}) ' on a desktop its activation opens the wizard already
+        t.login.GetType.GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t.login, {EventArgs.Empty})
+        Return 1
+    End Function
+
+    <Fact>
+    Public Sub NoThankYouToTheRecoverOfferEndsTheProgram()
+        Using p = Process.Start(New ProcessStartInfo("mono", """" & GetType(WizardFormTests).Assembly.Location & """ decline") With {.UseShellExecute = False})
+            If Not p.WaitForExit(60000) Then p.Kill()
+            p.WaitForExit()
+            Assert.Equal(0, p.ExitCode)
+        End Using
     End Sub
 
     <Fact>
