@@ -145,6 +145,8 @@ Public Class DownloadProcessor
         Dim pos As Integer = 0
         Dim fs As Stream = System.IO.File.Create(Destination)
 
+        Try
+
         Do
             SyncLock [lock]
                 If _Cancel Then
@@ -166,7 +168,7 @@ Public Class DownloadProcessor
             SyncLock [lock]
                 ' For 512,000 of 2,048,000 bytes this gives 25. Math.Round rounds halves to even,
                 ' so 12.5 gives 12.
-                _CurrentProgress = Math.Round((fs.Length * 100) / re.ContentLength)
+                If re.ContentLength > 0 Then _CurrentProgress = Math.Round((fs.Length * 100) / re.ContentLength)
                 If _CurrentProgress > 100 Then
                     _CurrentProgress = 100
                 End If
@@ -177,8 +179,10 @@ Public Class DownloadProcessor
 
         Loop
 
+        Finally
         s.Close()
         fs.Close()
+        End Try
 
         SyncLock [lock]
             ' Progress returns to 0 once the download loop ends, and extraction raises no further
@@ -195,6 +199,8 @@ Public Class DownloadProcessor
     ''' </summary>
 
     Private Sub DoWork()
+        Dim oStream As ZipInputStream = Nothing
+        Dim os As FileStream = Nothing
         Try
 
             ' A cancel requested before the worker reaches this point is cleared here.
@@ -205,6 +211,9 @@ Public Class DownloadProcessor
 
             ' Firstly Download the Data
             DownloadData(URL, My.Application.Info.DirectoryPath & "\" & File)
+            SyncLock [lock]
+                If _Cancel Then Throw New OperationCanceledException()
+            End SyncLock
             ' Reached only if the download did not throw, so a failed request leaves the old
             ' content in place. From here on the old content is gone even if extraction fails.
             If System.IO.Directory.Exists(Destination) Then
@@ -216,7 +225,7 @@ Public Class DownloadProcessor
             ' The first pass only creates folders and the second only writes files. The file pass
             ' never creates parent folders, so each folder a file lands in must exist as a
             ' directory entry or be Destination itself.
-            Dim oStream As ZipInputStream = New ZipInputStream(System.IO.File.OpenRead(My.Application.Info.DirectoryPath & "\" & Me.File))
+            oStream = New ZipInputStream(System.IO.File.OpenRead(My.Application.Info.DirectoryPath & "\" & Me.File))
             Dim zEnt As ZipEntry
 
             Do
@@ -261,7 +270,7 @@ Public Class DownloadProcessor
                     ' b.Length.
                     Dim b(blocklen) As Byte
 
-                    Dim os As FileStream = New FileStream(filePath, FileMode.Create)
+                    os = New FileStream(filePath, FileMode.Create)
 
                     Do
                         ' Returns data of the current entry only and 0 at its end.
@@ -296,6 +305,9 @@ Public Class DownloadProcessor
                 _Cancel = False
                 _LastException = ex
             End SyncLock
+        Finally
+            If os IsNot Nothing Then os.Close()
+            If oStream IsNot Nothing Then oStream.Close()
         End Try
     End Sub
 
