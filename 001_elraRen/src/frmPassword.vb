@@ -42,6 +42,7 @@ Public Class frmPassword
 
         ' The old password is kept in PrevPassword before being overwritten, and cleared only
         ' after a successful save.
+        Dim wasTempPasswordChanged As Boolean = ClientDomain.CurrentConfiguration.CurrentUser.TempPasswordChanged
         ClientDomain.CurrentConfiguration.CurrentUser.PrevPassword = ClientDomain.CurrentConfiguration.CurrentUser.Password
         ClientDomain.CurrentConfiguration.CurrentUser.Password = txtPass.Text
         ClientDomain.CurrentConfiguration.CurrentUser.TempPasswordChanged = True
@@ -59,6 +60,8 @@ Public Class frmPassword
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As ClientDomain.ValidationException
+            ClientDomain.CurrentConfiguration.CurrentUser.Password = ClientDomain.CurrentConfiguration.CurrentUser.PrevPassword
+            ClientDomain.CurrentConfiguration.CurrentUser.TempPasswordChanged = wasTempPasswordChanged
             MessageBox.Show(ex.Message, "Shopping Cart Elite", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
