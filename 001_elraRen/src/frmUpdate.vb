@@ -163,7 +163,7 @@ Public Class frmUpdate
                     Dim EntryPath As String = Component.Path
                     Dim ServerPath As String = Reader.GetValue("entryRelationship", GetType(System.String))
                     If ServerPath.Length > 0 Then
-                        If EntryPath.Substring(0, ServerPath.Length) = ServerPath Then
+                        If EntryPath.StartsWith(ServerPath, StringComparison.Ordinal) Then
                             EntryPath = EntryPath.Substring(ServerPath.Length)
                         End If
                     End If
@@ -207,8 +207,11 @@ Public Class frmUpdate
             Label1.Visible = True
             tmrProgressUpdate.Stop()
             lvList.Enabled = True
+            lnkCheck.Enabled = True
+            lnkUncheck.Enabled = True
 
             'BACK TO NORMAL
+            RemoveHandler butUpdate.Click, AddressOf butUpdate_Click
             AddHandler butUpdate.Click, AddressOf butUpdate_Click
             MessageBox.Show("Unexpecter error occured" & vbNewLine & Ex.ToString, "Shopping Cart Elite", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -243,7 +246,7 @@ Public Class frmUpdate
                     Windows.Forms.Application.Exit()
                 End If
             Else
-                DialogResult = DialogResult.Cancel
+                If DialogResult <> DialogResult.OK Then DialogResult = DialogResult.Cancel
             End If
         End If
     End Sub
