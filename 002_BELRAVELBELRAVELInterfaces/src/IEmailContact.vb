@@ -17,8 +17,8 @@ Public Interface IAccountWDEmail
     Property Email() As String
     Property IsReceivingMonthlyEmails() As Boolean
     Property IsReceivingSpecialsEmails() As Boolean
-    ReadOnly Property CreateDate() As Boolean
-    ReadOnly Property ApproveDate() As Boolean
+    ReadOnly Property CreateDate() As Date
+    ReadOnly Property ApproveDate() As Date
 End Interface
 
 ''' <summary>
