@@ -15,10 +15,10 @@ Public Class ClientItemTests
         Dim a As New Account
         a.ThemeID = 0
         Assert.Equal(eStatus.Modified, a.Status)
-        ' A template is new even when built from the service, and stays new when renamed.
         Dim t As New MarketplaceTemplate(New feederService.MarketplaceTemplate With {.Name = "T"})
+        Assert.Equal(eStatus.Unchanged, t.Status)
         t.Name = "Mine"
-        Assert.Equal(eStatus.Added, t.Status)
+        Assert.Equal(eStatus.Edited, t.Status)
     End Sub
 
     <Fact>
@@ -30,7 +30,7 @@ Public Class ClientItemTests
         Assert.Equal(eStatus.Deleted, s.Status)
         Dim t = New MarketplaceTemplate(New feederService.MarketplaceTemplate With {.ID = 2, .RawHTML = "<p/>"}).ConvertToFeeder()
         Assert.Equal("<p/>", t.RawHTML)
-        Assert.Equal(eStatus.Added, t.Status)
+        Assert.Equal(eStatus.Unchanged, t.Status)
         Dim dt As New DataTable
         dt.Columns.Add("id") : dt.Columns.Add("SupplierId")
         Dim r = New MarketplaceSupplier(dt.Rows.Add(DBNull.Value, "12"))

@@ -25,15 +25,17 @@ Namespace Business.Marketplace
         End Sub
 
         ''' <summary>
-        ''' A Nothing record keeps the empty defaults but still produces an Added template.
+        ''' A Nothing record keeps the empty defaults and produces an Added template.
         ''' </summary>
         Public Sub New(ByVal fM As feederService.MarketplaceTemplate)
             If fM IsNot Nothing Then
                 ID = fM.ID
                 Name = fM.Name
                 RawHTML = fM.RawHTML
+                Status = eStatus.Unchanged
+            Else
+                Status = eStatus.Added
             End If
-            Status = eStatus.Added
         End Sub
 
 
