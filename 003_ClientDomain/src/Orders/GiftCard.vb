@@ -39,6 +39,7 @@ Namespace Business.Orders
 
         Friend Sub New(ByVal Parent As GiftCardList, ByVal GiftCard As ClientDomain.feederService.GiftCard)
             Me.New(GiftCard)
+            _parent = Parent
             Status = eStatus.Unchanged
         End Sub
 
