@@ -70,7 +70,7 @@ Namespace Email
             Me.Errors.Clear()
             Me.Warnings.Clear()
 
-            If Me.Name.Trim = "" Then
+            If Me.Name Is Nothing OrElse Me.Name.Trim = "" Then
                 Me.Errors.Add(New ValidationError("Group name is required"))
             End If
 
@@ -104,8 +104,8 @@ Namespace Email
             ' MemberwiseClone copies every field, so the copy shares the same Parent collection.
             Dim s As EmailGroup = CType(Me.MemberwiseClone, EmailGroup)
 
-            s.Name = String.Copy(Me._name)
-            s.Description = String.Copy(Me._description)
+            s.Name = If(Me._name Is Nothing, Nothing, String.Copy(Me._name))
+            s.Description = If(Me._description Is Nothing, Nothing, String.Copy(Me._description))
             ' Setting Name and Description above marks the copy dirty. Assigning Status last gives
             ' the copy the original's status instead.
             s.Status = Me.Status
