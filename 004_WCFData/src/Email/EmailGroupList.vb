@@ -134,6 +134,7 @@ Namespace Email
         Public Function Delete(Group As BELRAVEL.BELRAVELInterfaces.IEmailGroup) As Boolean Implements BELRAVEL.BELRAVELInterfaces.IEmailGroupList.Delete
             ' Only marks the group as deleted. It stays in the list and is still written.
             Group.Status = eStatus.Deleted
+            Return True
         End Function
 
 #End Region
