@@ -56,7 +56,8 @@ Namespace Email
                 Return _Desc
             End Get
             Set(ByVal Value As String)
-                ' Unlike the other setters, changing Description does not mark the template dirty.
+                ' Like the other setters, changing Description marks the template dirty.
+                Me.Status = CDC.eStatus.dirty
                 _Desc = Value
             End Set
         End Property
