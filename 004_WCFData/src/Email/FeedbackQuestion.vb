@@ -58,7 +58,7 @@ Namespace Email
 
             ' The question text is required. Errors and Warnings were cleared above, so only this
             ' call's findings count.
-            If Me._name.Trim = "" Then
+            If Me._name Is Nothing OrElse Me._name.Trim = "" Then
                 Me.Errors.Add(New ValidationError("Question is required"))
             End If
 
