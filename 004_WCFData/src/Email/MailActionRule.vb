@@ -215,7 +215,7 @@ Namespace Email
             Me.Warnings.Clear()
 
             ' Errors accumulate, so one call can report several missing items at once.
-            If Me.Name.Trim = "" Then
+            If Me.Name Is Nothing OrElse Me.Name.Trim = "" Then
                 Me.Errors.Add(New ValidationError("Rule name is required"))
             End If
 
@@ -305,6 +305,7 @@ Namespace Email
         ''' </summary>
         Public Sub ReadFrom(ByVal br As System.IO.BinaryReader, ByVal parent As BI.IMailActionRuleList) Implements BI.IMailActionRule.ReadFrom
             Dim DetailLevel As Utils.eDetailLevel = CType(br.ReadByte, Utils.eDetailLevel)
+            If parent IsNot Nothing Then Me._parent = parent
             Me._id = br.ReadInt32
             Me._oldID = br.ReadInt32
             Me._name = br.ReadString
@@ -316,8 +317,8 @@ Namespace Email
                 ' A new MailFolder replaces any held folder. When the flag is False, the
                 ' previously held Folder is kept.
                 Me._folder = New MailFolder
-                ' Uses the Parent already on this rule, not the parent argument. Parent, and its
-                ' own Parent, must therefore be set before ReadFrom whenever a folder is on the
+                ' Uses this rule's Parent, taken from the parent argument when one is given.
+                ' Parent, and its own Parent, must therefore be set whenever a folder is on the
                 ' stream.
                 Me._folder.ReadFrom(br, Me._parent.Parent.Folders)
             End If
