@@ -112,7 +112,7 @@ Namespace Email
             Errors.Clear()
             Warnings.Clear()
 
-            If Name.Trim = "" Then
+            If Name Is Nothing OrElse Name.Trim = "" Then
                 Errors.Add(New ValidationError("Mailbox Name is required"))
             End If
             If Errors.Count > 0 OrElse Warnings.Count > 0 Then
