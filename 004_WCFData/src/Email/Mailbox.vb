@@ -1048,6 +1048,8 @@ Namespace Email
 
             Dim DetailLevel As eDetailLevel = CType(br.ReadByte, eDetailLevel)
 
+            _parent = parent
+
             _id = br.ReadInt32
             _oldID = br.ReadInt32
             _Name = br.ReadString
