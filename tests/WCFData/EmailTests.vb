@@ -66,6 +66,7 @@ Public Class EmailTests
         m.Attachments.Add(a)
         Assert.Contains("maximum size", Assert.Throws(Of BELRAVELException)(Function() m.NewAttachment(f)).Message)
         Assert.Contains("[exe]", Assert.Throws(Of BELRAVELException)(Function() m.NewAttachment("setup.exe")).Message)
+        Assert.Contains("[EXE]", Assert.Throws(Of BELRAVELException)(Function() m.NewAttachment("SETUP.EXE")).Message)
         File.Delete(f)
     End Sub
 

@@ -574,7 +574,7 @@ Partial Public Class Message
         For Each ext In Mailbox.ForbiddenFileExtensions
             ' The extension is compared without its dot, so the forbidden list holds bare
             ' extensions such as "exe".
-            If System.IO.Path.GetExtension(Filename).Replace(".", "") = ext Then
+            If String.Equals(System.IO.Path.GetExtension(Filename).Replace(".", ""), ext, StringComparison.OrdinalIgnoreCase) Then
                 Throw BELRAVELException.CreateException(eExceptionType.Warning, eExceptionSubType.Validation, "Attachments with [" & System.IO.Path.GetExtension(Filename).Replace(".", "") & "] are not allowed")
             End If
         Next
