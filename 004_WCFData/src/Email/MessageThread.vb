@@ -131,6 +131,7 @@ Namespace Email
             End Get
             Set(ByVal value As BELRAVEL.BELRAVELInterfaces.ITicket)
                 _ticket = value
+                Status = eStatus.Dirty
             End Set
         End Property
 
@@ -202,7 +203,7 @@ Namespace Email
                     For Each fb In msg.Feedbacks
                         msb.Append("		<tr>" & _
                             "			<td valign=""top"">Response:</td>" & _
-                            "			<td>" & fb.Answer & "</td>" & _
+                            "			<td>" & System.Web.HttpUtility.HtmlEncode(fb.Answer) & "</td>" & _
                             "		</tr>")
                     Next
                 End If
