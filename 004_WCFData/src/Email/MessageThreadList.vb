@@ -23,6 +23,7 @@ Public Class MessageThreadList
     Public Function Delete(ByVal Mes As BELRAVELInterfaces.IMessageThread) As Boolean Implements BELRAVELInterfaces.IMessageThreadList.Delete
 
         Mes.Status = eStatus.Deleted
+        Return True
 
     End Function
 
@@ -107,11 +108,13 @@ Public Class MessageThreadList
  
         Dim o As New MessageThread
         o.Parent = Me
-        o.ID = GetNewID()
-        o.Messages = New MessageList
-        o.Messages.Parent = o
-        o.Status = eStatus.Draft
-        all.Add(o)
+        SyncLock Me.lockList
+            o.ID = GetNewID()
+            o.Messages = New MessageList
+            o.Messages.Parent = o
+            o.Status = eStatus.Draft
+            all.Add(o)
+        End SyncLock
         Return o.Messages.NewMessage(Type, Template)
 
     End Function
