@@ -50,6 +50,9 @@ Namespace EmailMarketing
             If _websites IsNot Nothing Then
                If _websites.IsDirty Then Return True
             End If
+            If _owners IsNot Nothing Then
+               If _owners.IsDirty Then Return True
+            End If
             Return False
          End Get
       End Property
