@@ -20,6 +20,7 @@ Public Class ResearchCampaignList
     Public Function Delete(ByVal Campaign As BELRAVELInterfaces.IResearchCampaign) As Boolean Implements BELRAVELInterfaces.IResearchCampaignList.Delete
 
         Campaign.Status = eStatus.Deleted
+        Return True
 
     End Function
 
