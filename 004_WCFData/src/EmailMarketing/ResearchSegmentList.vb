@@ -31,6 +31,7 @@ Public Class ResearchSegmentList
     Public Function Delete(ByVal Segment As BELRAVELInterfaces.IResearchSegment) As Boolean Implements BELRAVELInterfaces.IResearchSegmentList.Delete
 
         Segment.Status = eStatus.Deleted
+        Return True
 
     End Function
 
