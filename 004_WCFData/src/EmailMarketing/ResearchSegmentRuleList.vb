@@ -43,6 +43,8 @@ Public Class ResearchSegmentRuleList
         Rule.Status = eStatus.Deleted
         Rule.LocalStatus = eStatus.Changed
 
+        Return True
+
     End Function
 
     Public Function GetList() As System.Collections.ArrayList Implements BELRAVEL.BELRAVELInterfaces.IResearchSegmentRuleList.GetList
