@@ -557,9 +557,11 @@ Namespace EmailMarketing
         Public ReadOnly Property Columns() As Dictionary(Of String, Integer) Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsite.Columns
             'Dictionary of columns and the associated location of the column, Displayed Columns
             Get
-                If columnList.Count = 0 Then
-                    PopulateColumns()
-                End If
+                SyncLock columnList
+                    If columnList.Count = 0 Then
+                        PopulateColumns()
+                    End If
+                End SyncLock
                 Return columnList
             End Get
         End Property
@@ -569,9 +571,11 @@ Namespace EmailMarketing
             Get
                 ' This tests columnList, not dataColumnList. PopulateColumns fills both in one
                 ' call, so they are empty or full together.
-                If columnList.Count = 0 Then
-                    PopulateColumns()
-                End If
+                SyncLock columnList
+                    If columnList.Count = 0 Then
+                        PopulateColumns()
+                    End If
+                End SyncLock
                 Return dataColumnList
             End Get
         End Property
@@ -588,7 +592,7 @@ Namespace EmailMarketing
 
         Public ReadOnly Property Domain() As String Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsite.Domain
             Get
-                Dim retval As String = URL
+                Dim retval As String = If(URL, "")
                 Dim i As Integer = retval.LastIndexOf("."c)
                 If i >= 0 Then
                     retval = retval.Substring(0, i)
