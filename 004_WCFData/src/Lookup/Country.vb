@@ -296,6 +296,9 @@ Namespace Lookup
         Public Function CompareTo(ByVal obj As Object) As Integer Implements System.IComparable.CompareTo
             If TypeOf obj Is Country Then
                 Dim c As Country = CType(obj, Country)
+                If countryCode = c.countryCode Then
+                    Return String.Compare(countryName, obj.ToString)
+                End If
                 If countryCode = "US" Then
                     Return -1
                 End If
