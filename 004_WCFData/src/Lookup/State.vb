@@ -12,7 +12,7 @@ Namespace Lookup
         Public Overrides ReadOnly Property IsDirty() As Boolean
             Get
                 If MyBase.IsDirty Then Return True
-                If CType(ShippingRestriction, BELRAVEL.ISingleBase).IsDirty Then Return True
+                If _ShippingRestriction IsNot Nothing AndAlso CType(ShippingRestriction, BELRAVEL.ISingleBase).IsDirty Then Return True
                 Return False
             End Get
         End Property
@@ -89,6 +89,7 @@ Namespace Lookup
             ' Zips are cleared even at NoSubObjects, so a state read without sub-objects has none.
             ' Country, by contrast, keeps its states when none are sent.
             Z.Clear()
+            zipSorted = False
             If DetailLevel <> BELRAVEL.eDetailLevel.NoSubObjects Then
                 Z.Clear()
                 cnt = br.ReadInt32
@@ -153,7 +154,7 @@ Namespace Lookup
             rez._State = Me._State
             rez._Tax = Me._Tax
             rez._TaxShipping = Me._TaxShipping
-            rez.Z = Me.Z
+            rez.Z.AddRange(Me.Z)
             rez.Status = Me.Status
             Return rez
         End Function
