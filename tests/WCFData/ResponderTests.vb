@@ -77,6 +77,8 @@ Public Class ResponderTests
         Assert.Equal(#1/8/2024 10:00:00 AM#, a.EmailScheduled(t2)) ' Sunday moved to Monday
         t2.SendOn = 127 : t2.SendAt = TimeSpan.Zero
         Assert.Equal({True, True, True}, {a.isTimeToSend(t2), a.isTimeToCall(t2), a.isTimeToSMS(t2)})
+        CType(a, ResponderAccount).EmailStats(0).sentDate = Now.Date.AddDays(-2).AddHours(12) ' due today, two days after a noon send
+        Assert.Equal({True, True, True}, {a.isTimeToSend(t2), a.isTimeToCall(t2), a.isTimeToSMS(t2)})
     End Sub
 
     <Fact>

@@ -343,7 +343,7 @@ Namespace Responder
             If LastValid IsNot Nothing Then
               If LastValid.stats.sentDate >= CDate("1/1/2000") Then
                 'delay days have passed since last send
-                If LastValid.stats.sentDate.AddDays(T.delayDays) <= Now.Date Then
+                If LastValid.stats.sentDate.Date.AddDays(T.delayDays) <= Now.Date Then
                   If T.conditionMsgID > 0 Then
                     ' otherwise use condition message if set to see if conditions apply
                     ' first must select the condition message that matches condition id
@@ -556,7 +556,7 @@ Namespace Responder
             If LastValid IsNot Nothing Then
               If LastValid.stats.sentDate >= CDate("1/1/2000") Then
                 'delay days have passed since last send
-                If LastValid.stats.sentDate.AddDays(T.delayDays) <= Now.Date Then
+                If LastValid.stats.sentDate.Date.AddDays(T.delayDays) <= Now.Date Then
                   If (1 << Now.DayOfWeek) And T.SendOn Then
                     If T.CallAt <= Now.TimeOfDay Then
                       Return True
@@ -602,7 +602,7 @@ Namespace Responder
             If LastValid IsNot Nothing Then
               If LastValid.stats.sentDate >= CDate("1/1/2000") Then
                 'delay days have passed since last send
-                If LastValid.stats.sentDate.AddDays(T.delayDays) <= Now.Date Then
+                If LastValid.stats.sentDate.Date.AddDays(T.delayDays) <= Now.Date Then
                   If (1 << Now.DayOfWeek) And T.SendOn Then
                     If T.SMSAt <= Now.TimeOfDay Then
                       Return True
