@@ -33,6 +33,7 @@ Namespace Users
         ''' </summary>
         Public Function Delete(ByVal Task As IAssignedTask) As Boolean Implements BELRAVELInterfaces.IAssignedTaskList.Delete
             CType(Task, SingleBase).Status = eStatus.ToDelete
+            Return True
 
         End Function
 
