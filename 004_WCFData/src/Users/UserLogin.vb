@@ -36,7 +36,7 @@ Namespace Users
         Public Overrides Function ToString() As String
             ' A title of only whitespace counts as no title. The fallback is at most the first 100
             ' characters of the message.
-            If Me.Title.Trim <> "" Then Return Me.Title
+            If Trim(Me.Title) <> "" Then Return Me.Title
             Return Microsoft.VisualBasic.Left(Me.Message, 100)
         End Function
 
