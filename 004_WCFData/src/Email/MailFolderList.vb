@@ -21,6 +21,7 @@ Namespace Email
         ''' </summary>
         Public Function Delete(ByVal Folder As BELRAVELInterfaces.IMailFolder) As Boolean Implements BELRAVELInterfaces.IMailFolderList.Delete
             CType(Folder, SingleBase).Status = eStatus.Deleted
+            Return True
         End Function
 
         Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IMailFolderList.GetList

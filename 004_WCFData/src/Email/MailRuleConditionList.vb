@@ -22,6 +22,7 @@ Namespace Email
         ''' </summary>
         Public Function Delete(ByVal Action As BELRAVELInterfaces.IMailRuleCondition) As Boolean Implements BELRAVELInterfaces.IMailRuleConditionList.Delete
             CType(Action, SingleBase).Status = eStatus.Deleted
+            Return True
         End Function
 
         Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IMailRuleConditionList.GetList

@@ -22,6 +22,7 @@ Namespace EmailMarketing
         ''' </summary>
         Public Function Delete(ByVal Owner As BELRAVELInterfaces.IResearchWebsiteOwner) As Boolean Implements BELRAVELInterfaces.IResearchWebsiteOwnerList.Delete
             DirectCast(Owner, ISingleBase).Status = eStatus.Deleted
+            Return True
         End Function
 
         Public Function GetList() As System.Collections.ArrayList Implements BELRAVELInterfaces.IResearchWebsiteOwnerList.GetList
