@@ -282,7 +282,7 @@ Public Class EmailTests
 
     <Fact>
     Public Sub ValidateWithoutHtmlRejectsMarkup()
-        ' Runs through issue 4's TextConverter (checked against a trial merge with wcfcore).
+        ' Runs through Articles/TextConverter and the SautinSoft stand-in.
         Dim m As New Message With {.SendTo = "a@x.com", .SenderEmail = "me@x.com", .Body = "plain text"}
         Assert.True(m.Validate(0))
         m.Body = "<b>bold</b> text"
