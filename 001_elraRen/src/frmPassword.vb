@@ -5,7 +5,7 @@ Public Class frmPassword
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Me.MouseDown, AddressOf frmLogin_MouseDown
+        AddHandler Me.MouseDown, AddressOf frmPassword_MouseDown
     End Sub
 
     Private Sub butClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butClose.Click
@@ -67,12 +67,12 @@ Public Class frmPassword
         End Try
     End Sub
 
-    Private Sub frmLogin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmPassword_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         IsDragging = True
         ClickedPoint = New Point(e.X, e.Y)
     End Sub
 
-    Private Sub frmLogin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmPassword_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If IsDragging = True Then
             Dim cpt As Point = Me.PointToScreen(New Point(e.X, e.Y))
             ' Location is the cursor's screen point minus ClickedPoint, e.g. (400,300) - (10,5) =
@@ -82,7 +82,7 @@ Public Class frmPassword
         End If
     End Sub
 
-    Private Sub frmLogin_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub frmPassword_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         IsDragging = False
     End Sub
 End Class

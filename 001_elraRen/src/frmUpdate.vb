@@ -15,12 +15,12 @@ Public Class frmUpdate
     Private IsDragging As Boolean
     Private ClickedPoint As Point
 
-    Private Sub frmLogin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmUpdate_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         IsDragging = True
         ClickedPoint = New Point(e.X, e.Y)
     End Sub
 
-    Private Sub frmLogin_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmUpdate_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If IsDragging Then
             Dim OurPoint As Point
             OurPoint = PointToScreen(New Point(e.X, e.Y))
@@ -29,7 +29,7 @@ Public Class frmUpdate
         End If
     End Sub
 
-    Private Sub frmLogin_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub frmUpdate_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         IsDragging = False
     End Sub
 
