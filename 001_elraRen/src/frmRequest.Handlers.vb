@@ -350,7 +350,7 @@ Partial Public Class frmRequest
     ''' <summary>
     ''' A countdown of 1 makes the tick handler stop the timer and open the welcome page at once.
     ''' </summary>
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSkype.LinkClicked
+    Private Sub lnkSkype_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSkype.LinkClicked
         Try
             welcomeCountdown = 1
             tmrWelcome_Tick(Me, System.EventArgs.Empty)
