@@ -230,6 +230,7 @@ Public Class EmailTests
         Dim f = b.Folders.NewFolder(), t As New EmailTemplate With {.Name = "Welcome"}
         f.Name = "Orders" : b.Folders.GetList.Add(f)
         f.Actions.GetList.Add(f.Actions.NewAction()) : f.Actions.Item(-1).EmailAddress = "o@x.com"
+        f.Actions.Item(-1).Account = New ClientDomain.Business.Accounts.Account With {.ID = 12}
         Dim r = AddRule(CType(b.ActionRules, MailActionRuleList), eEmailMarketingLogicalLinkType.Or,
                         (eEmailObjectType.Subject, eEmailMarketingCondition.StartsWith, "order"))
         r.Name = "file orders" : r.SaveToFolderAction = True : r.Folder = f
@@ -244,6 +245,9 @@ Public Class EmailTests
         Assert.NotNull(CType(copy.EmailTags.GetList(0), EmailTemplate).GetTag("~n~"))
         Assert.Equal({"exe", "bat"}, copy.ForbiddenFileExtensions)
         Assert.True(copy.IsDirty)
+        Dim again As New FolderAction With {.Account = New ClientDomain.Business.Accounts.Account}
+        again.ReadFrom(Stream(Sub(w) copy.Folders.Item("Orders").Actions.Item(-1).WriteTo(w, eDetailLevel.Full)), Nothing)
+        Assert.Equal(12, again.Account.ID)
     End Sub
 
     <Fact>

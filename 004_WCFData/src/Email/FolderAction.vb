@@ -13,11 +13,13 @@ Namespace Email
 #Region " Private Variables "
 
         Private _account As BI.IAccount
+        Private _accountID As Integer
         Private _emailAddress As String
         Private _id As Integer
         Private _oldID As Integer
         Private _parent As BI.IFolderActionList
         Private _supplier As BI.ISupplier
+        Private _supplierID As Integer
 
 #End Region
 
@@ -150,17 +152,18 @@ Namespace Email
             Else
                 bw.Write(Me._emailAddress)
             End If
-            ' Only the IDs of the linked Account and Supplier go on the stream, with 0 when none
-            ' is set, so the reader receives IDs rather than the objects.
+            ' Only the IDs of the linked Account and Supplier go on the stream, with the ID last
+            ' read (0 when none) when no object is set, so the reader receives IDs rather than
+            ' the objects.
             If Me._account IsNot Nothing Then
                 bw.Write(Me._account.ID)
             Else
-                bw.Write(CInt(0))
+                bw.Write(Me._accountID)
             End If
             If Me._supplier IsNot Nothing Then
                 bw.Write(Me._supplier.ID)
             Else
-                bw.Write(CInt(0))
+                bw.Write(Me._supplierID)
             End If
             bw.Write(CInt(Me.Status))
         End Sub
@@ -175,18 +178,17 @@ Namespace Email
             Me._oldID = br.ReadInt32
             Me._emailAddress = br.ReadString
             ' The ID is written into the Account object already held, which a clone also shares.
-            ' With no Account held, the value is read and dropped so the following fields stay
-            ' aligned.
+            ' With no Account held, the ID is kept for WriteTo to write back.
             If Me._account IsNot Nothing Then
                 Me._account.ID = br.ReadInt32
             Else
-                br.ReadInt32()
+                Me._accountID = br.ReadInt32
             End If
-            ' Same rule as Account: with no Supplier held, the ID is consumed and discarded.
+            ' Same rule as Account: with no Supplier held, the ID is kept.
             If Me._supplier IsNot Nothing Then
                 Me._supplier.ID = br.ReadInt32
             Else
-                br.ReadInt32()
+                Me._supplierID = br.ReadInt32
             End If
             ' Status comes last, after every data field.
             Me.Status = CType(br.ReadInt32, Utils.eStatus)
