@@ -166,7 +166,7 @@ Public MustInherit Class SingleBase
     ''' </summary>
     Public Function ValidatePhoneNumber(ByVal Phone As String) As Boolean Implements ISingleBase.ValidatePhoneNumber
         Dim j As Integer
-        Dim Nums(0 To 128) As Int16
+        Dim Nums(0 To 65535) As Int16
         Dim ln As Int16
         Dim Uniq As Int16
 
@@ -175,9 +175,9 @@ Public MustInherit Class SingleBase
         ln = Len(Phone)
 
         For j = 1 To ln
-            Nums(Asc(Mid$(Phone, j, 1))) = Nums(Asc(Mid$(Phone, j, 1))) + 1
+            Nums(AscW(Mid$(Phone, j, 1))) = Nums(AscW(Mid$(Phone, j, 1))) + 1
             ' VB True is -1, so this adds 1 the first time a character is seen.
-            Uniq = Uniq + (Nums(Asc(Mid$(Phone, j, 1))) = 1) * -1
+            Uniq = Uniq + (Nums(AscW(Mid$(Phone, j, 1))) = 1) * -1
         Next
 
         If Uniq < 3 Then Return False

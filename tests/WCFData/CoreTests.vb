@@ -26,6 +26,7 @@ Public Class CoreTests
         Assert.Equal("555-123-4567 x 12", r.FormatPhoneNumber("555-123-4567-12", Mask))
         Assert.False(r.ValidatePhoneNumber("1111111111"))
         Assert.True(r.ValidatePhoneNumber("5551234567"))
+        Assert.True(r.ValidatePhoneNumber("555" & ChrW(160) & "123 4567"))
     End Sub
 
     <Fact>
