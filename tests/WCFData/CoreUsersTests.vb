@@ -14,7 +14,7 @@ Public Class CoreUsersTests
     Public Sub TaskListsSurviveWriteAndRead()
         Dim created As Date = #3/4/2020 10:00:00 AM#
         Dim tasks As New WCFData.Users.PersonalTaskList
-        Dim t As New WCFData.Users.PersonalTask With {.ID = 5, .Title = "Call", .Message = "m", .CreateDate = created, .TicketID = 7}
+        Dim t As New WCFData.Users.PersonalTask With {.ID = 5, .Title = "Call", .Message = "m", .CreateDate = created, .TicketID = 7, .Creator = New WCFData.Users.SimpleUser(9, "ann")}
         t.Folder = New WCFData.FollowupFolder With {.ID = 3, .Name = "Sales"}
         tasks.GetList.Add(t)
         Dim back As New WCFData.Users.PersonalTaskList
@@ -23,6 +23,7 @@ Public Class CoreUsersTests
         Assert.Equal("Sales", back(5).Folder.Name)
         Assert.Equal(created, back(5).CreateDate)
         Assert.Equal(7, back(5).TicketID)
+        Assert.Equal("ann", back(5).Creator.Username)
 
         Dim fl As New WCFData.Users.FollowupList
         fl.GetList.Add(New WCFData.Users.Followup With {.ID = 2, .Reason = "Call back"})

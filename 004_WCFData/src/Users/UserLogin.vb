@@ -317,8 +317,8 @@ Namespace Users
             Dim ID As Integer = br.ReadInt32
             Dim CreatorName As String = br.ReadString()
             ' The creator ID and name are always read to keep the stream position. Creator is
-            ' cleared when the ID is not positive.
-            If ID <= 0 Then Me._Creator = Nothing
+            ' cleared when the ID is not positive, and made from them otherwise.
+            If ID <= 0 Then Me._Creator = Nothing Else Me._Creator = New SimpleUser(ID, CreatorName)
 
             If Me._folder Is Nothing Then Me._folder = New WCFData.FollowupFolder
             Me._folder.ReadFrom(br, Nothing, Nothing)
