@@ -93,6 +93,21 @@ Public Class MarketingTests
         Assert.Equal(501, w.ID)
         Assert.Same(w, c.Websites.Item(501))
         Assert.Equal(3, c.Websites.Count)
+
+        ' Websites read by name only have no URL: removing one, or the reply to deleting one, drops it.
+        For Each id In {600, 601}
+            ms = New IO.MemoryStream : bw = New IO.BinaryWriter(ms)
+            bw.Write(1) : Call New ResearchWebsite With {.ID = id}.WriteTo(bw, eDetailLevel.NameOnly)
+            ms.Position = 0
+            c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
+        Next
+        c.Websites.Remove(c.Websites.Item(600))
+        c.Websites.Delete(c.Websites.Item(601))
+        ms = New IO.MemoryStream : bw = New IO.BinaryWriter(ms)
+        bw.Write(1) : Call New ResearchWebsite With {.ID = 602, .OldID = 601}.WriteTo(bw, eDetailLevel.NameOnly)
+        ms.Position = 0
+        c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
+        Assert.Equal(3, c.Websites.Count)
     End Sub
 
     <Fact>

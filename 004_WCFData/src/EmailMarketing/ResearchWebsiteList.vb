@@ -43,7 +43,7 @@ Public Class ResearchWebsiteList
     ''' Removes the entry only from the URL index, so Item(id) still returns it.
     ''' </summary>
     Public Sub Remove(ByVal Website As BELRAVELInterfaces.IResearchWebsite) Implements BELRAVELInterfaces.IResearchWebsiteList.Remove
-        all.Remove(Website.URL.ToLower)
+        all.Remove(If(Website.URL Is Nothing, Website.ID.ToString, Website.URL.ToLower))
 
     End Sub
 
@@ -151,7 +151,7 @@ Public Class ResearchWebsiteList
             If Not tempWebsite Is Nothing Then
                 If tempWebsite.Status = eStatus.Deleted Then
                     ' The user Deleted this object
-                    all.Remove(tempWebsite.URL.ToLower)
+                    all.Remove(If(tempWebsite.URL Is Nothing, tempWebsite.ID.ToString, tempWebsite.URL.ToLower))
                     dictAll.Remove(tmp.OldID)
                 Else
                     ' The existing object takes the new ID, and its ID setter moves the ID index
