@@ -102,7 +102,7 @@ Public Class MarketingTests
             c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
         Next
         c.Websites.Remove(c.Websites.Item(600))
-        c.Websites.Delete(c.Websites.Item(601))
+        Assert.True(c.Websites.Delete(c.Websites.Item(601)))
         ms = New IO.MemoryStream : bw = New IO.BinaryWriter(ms)
         bw.Write(1) : Call New ResearchWebsite With {.ID = 602, .OldID = 601}.WriteTo(bw, eDetailLevel.NameOnly)
         ms.Position = 0

@@ -36,6 +36,7 @@ Public Class ResearchWebsiteList
     Public Function [Delete](ByVal Website As BELRAVEL.BELRAVELInterfaces.IResearchWebsite) As Boolean Implements BELRAVEL.BELRAVELInterfaces.IResearchWebsiteList.Delete
 
         Website.Status = eStatus.Deleted
+        Return True
 
     End Function
 
