@@ -95,18 +95,15 @@ Public Class MarketingTests
         Assert.Equal(3, c.Websites.Count)
 
         ' Websites read by name only have no URL: removing one, or the reply to deleting one, drops it.
-        For Each id In {600, 601}
-            ms = New IO.MemoryStream : bw = New IO.BinaryWriter(ms)
-            bw.Write(1) : Call New ResearchWebsite With {.ID = id}.WriteTo(bw, eDetailLevel.NameOnly)
-            ms.Position = 0
-            c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
-        Next
+        Dim named = Function(id As Integer, oldID As Integer) Stream(Sub(bwr)
+                                                                           bwr.Write(1)
+                                                                           Call New ResearchWebsite With {.ID = id, .OldID = oldID}.WriteTo(bwr, eDetailLevel.NameOnly)
+                                                                       End Sub)
+        c.Websites.ReadFrom(named(600, 0), c)
+        c.Websites.ReadFrom(named(601, 0), c)
         c.Websites.Remove(c.Websites.Item(600))
         Assert.True(c.Websites.Delete(c.Websites.Item(601)))
-        ms = New IO.MemoryStream : bw = New IO.BinaryWriter(ms)
-        bw.Write(1) : Call New ResearchWebsite With {.ID = 602, .OldID = 601}.WriteTo(bw, eDetailLevel.NameOnly)
-        ms.Position = 0
-        c.Websites.ReadFrom(New IO.BinaryReader(ms), c)
+        c.Websites.ReadFrom(named(602, 601), c)
         Assert.Equal(3, c.Websites.Count)
     End Sub
 
